@@ -157,8 +157,8 @@ Partial Public Class Form1
         napisy(2).wydruk_inwestor = "INWESTOR"
         napisy(1).wydruk_wykonawca = "                    WYKONAWCA "
         napisy(2).wydruk_wykonawca = "                    PERFORMER  "
-        napisy(1).wydruk_inwestor = "Data wydruku: "
-        napisy(2).wydruk_inwestor = "Print date:   "
+        napisy(1).wydruk_dataw = "Data wydruku: "
+        napisy(2).wydruk_dataw = "Print date:   "
         napisy(1).wydruk_strona = "Strona: "
         napisy(2).wydruk_strona = "Page: "
 
@@ -268,10 +268,10 @@ Partial Public Class Form1
         Plik.Text = aktulne_napisy.menu_plik
 
         ' Only enabled tabs get new text, so a disabled tab keeps whatever it showed before.
-        ' TabControl1 must hold at least three pages, or Item(2) throws.
+        ' TabPage3 is named, not indexed, since Form1_Load removes it when there is no internet.
         If (TabControl1.TabPages.Item(0).Enabled) Then TabControl1.TabPages.Item(0).Text = aktulne_napisy.Tab0
         If (TabControl1.TabPages.Item(1).Enabled) Then TabControl1.TabPages.Item(1).Text = aktulne_napisy.Tab1
-        If (TabControl1.TabPages.Item(2).Enabled) Then TabControl1.TabPages.Item(2).Text = aktulne_napisy.Tab2
+        If (TabPage3.Enabled) Then TabPage3.Text = aktulne_napisy.Tab2
 
         GroupBox1.Text = aktulne_napisy.Filtr1
         GroupBox2.Text = aktulne_napisy.Filtr2

@@ -59,6 +59,30 @@ Partial Public Class Form1
         RaiseEvent RsEvent()
     End Sub
 
+    ''' <summary>
+    ''' Ends a reception once bytes have come and Receiver has timed out: closes the port and hands
+    ''' the text on through Display1.
+    ''' </summary>
+    Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+        If rozpoczeta_transmisja = 1 And transmisja_rs = False Then
+            Timer1.Enabled = False
+            ClosePort()
+            ToolStripLabel1.ForeColor = SystemColors.ControlText
+            Display1()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Handles RsEvent: the text received from the machine goes the way a file's text goes.
+    ''' </summary>
+    Private Sub EventHandler2()
+        Przetworz_tekst()
+    End Sub
+
+    Private Sub ClosePort()
+        If COMPort.IsOpen Then COMPort.Close()
+    End Sub
+
     Private Sub Tekst_Do_TextBoxa(ByVal text As String) 'wprowadzanie tekstu do textboxa
         rozpoczeta_transmisja = 1  ' 1- jest transmisja
         ' This is called from the serial thread. Invoke blocks that thread until the UI thread has

@@ -274,7 +274,6 @@ Partial Public Class Form1
         Dim licznikpetli As Integer
         Dim otwieraczplik As New OpenFileDialog
         Dim nazwa_pliku_pelna As String
-        Dim addmarker As String
 
 
         licznikpetli = 0
@@ -363,105 +362,7 @@ Partial Public Class Form1
             End Select
 
 
-            Read_info_line()
-
-            ' Machine type 2 skips weld parsing, and the weld tools are disabled further down.
-            If rodzaj_maszyny <> 2 Then
-                Dane_eop()
-            Else
-                DataGridView1.Rows.Clear()
-            End If
-
-            ' Wczytane_dane is set True inside Dane_eop and is not cleared here.
-            If Wczytane_dane = True Then
-
-                DataGridView1.Rows.Clear()
-                Fillgrid_eop(operator_combo1.Text, filtr_zgrzewy_od.Value, filtr_zgrzewy_do.Value)
-                If gridIndex > 0 Then
-                    DataGridView1.ClearSelection()
-                    DataGridView1.Rows(0).Selected = True
-                End If
-            End If
-
-
-            If Stary_program = False Then
-                ' And does not short-circuit, so all three conditions are evaluated. The map is
-                ' set up only with the GPS flag set and a network available.
-                If dane_plikowe.gps = 1 And My.Computer.Network.IsAvailable = True And internet_ping = True Then
-
-                    InitialZoom = 16
-                    InitialLatitude = zgrzewy(biezacy_zgrzew).lat_geo_google
-                    InitialLongitude = zgrzewy(biezacy_zgrzew).lng_geo_google
-                    InitialMapType = GoogleMapType.Satellite
-
-                    ' The page loaded in WebBrowser2 must expose Initialize and AddMarker script
-                    ' functions. The map type is passed as an integer.
-                    WebBrowser2.Document.InvokeScript("Initialize", New Object() {InitialZoom, InitialLatitude, InitialLongitude, CInt(InitialMapType)})
-
-                    addmarker = "1"
-                    WebBrowser2.Document.InvokeScript("AddMarker", New Object() {addmarker, InitialLatitude, InitialLongitude})
-
-                    ToolStripButton6.Enabled = True
-
-                End If
-            End If
-
-            WykresFast(biezacy_zgrzew)
-
-            If rodzaj_maszyny <> 2 Then
-
-                ToolStripButton2.Enabled = True
-                ToolStripButton5.Enabled = True
-                ToolStripButton7.Enabled = True
-
-                DrukujZgrzewMenuItem.Enabled = True
-                ListaZgrzewowMenuItem.Enabled = True
-                DrukujTekstMenuItem.Enabled = True
-                ZapiszNaDysk_menu.Enabled = True
-
-                ToolStripButton2.Enabled = True
-                ToolStripButton5.Enabled = True
-                ToolStripButton7.Enabled = True
-
-                DateTimePicker1.Enabled = True
-                DateTimePicker2.Enabled = True
-                operator_combo1.Enabled = True
-                budowa_combo1.Enabled = True
-                filtr_zgrzewy_od.Enabled = True
-                filtr_zgrzewy_do.Enabled = True
-                Button3.Enabled = True
-                RadioButton1.Enabled = True
-                RadioButton2.Enabled = True
-                RadioButton3.Enabled = True
-
-                TabControl1.SelectTab(1)
-            Else
-
-                DrukujZgrzewMenuItem.Enabled = False
-                ListaZgrzewowMenuItem.Enabled = False
-                DrukujTekstMenuItem.Enabled = False
-                ZapiszNaDysk_menu.Enabled = False
-
-                ToolStripButton2.Enabled = False
-                ToolStripButton5.Enabled = False
-                ToolStripButton6.Enabled = False
-                ToolStripButton7.Enabled = False
-
-                DateTimePicker1.Enabled = False
-                DateTimePicker2.Enabled = False
-                operator_combo1.Enabled = False
-                budowa_combo1.Enabled = False
-                filtr_zgrzewy_od.Enabled = False
-                filtr_zgrzewy_do.Enabled = False
-                Button3.Enabled = False
-                RadioButton1.Enabled = False
-                RadioButton2.Enabled = False
-                RadioButton3.Enabled = False
-
-                TabControl1.SelectTab(0)
-                TabControl1.TabPages(1).Enabled = False
-                TabControl1.TabPages(2).Enabled = False
-            End If
+            Przetworz_tekst()
 
         Catch
 
@@ -469,6 +370,113 @@ Partial Public Class Form1
             MessageBox.Show(aktulne_napisy.plikerror, Str(liczba_linii))
 
         End Try
+    End Sub
+    ''' <summary>
+    ''' Takes the readout text in TextBox1, from a file or from the machine, into the grid, the
+    ''' chart and the map, and enables the weld tools when the machine type is known.
+    ''' </summary>
+    Sub Przetworz_tekst()
+        Dim addmarker As String
+
+        Read_info_line()
+
+        ' Machine type 2 skips weld parsing, and the weld tools are disabled further down.
+        If rodzaj_maszyny <> 2 Then
+            Dane_eop()
+        Else
+            DataGridView1.Rows.Clear()
+        End If
+
+        ' Wczytane_dane is set True inside Dane_eop and is not cleared here.
+        If Wczytane_dane = True Then
+
+            DataGridView1.Rows.Clear()
+            Fillgrid_eop(operator_combo1.Text, filtr_zgrzewy_od.Value, filtr_zgrzewy_do.Value)
+            If gridIndex > 0 Then
+                DataGridView1.ClearSelection()
+                DataGridView1.Rows(0).Selected = True
+            End If
+        End If
+
+
+        If Stary_program = False Then
+            ' And does not short-circuit, so all three conditions are evaluated. The map is
+            ' set up only with the GPS flag set and a network available.
+            If dane_plikowe.gps = 1 And My.Computer.Network.IsAvailable = True And internet_ping = True Then
+
+                InitialZoom = 16
+                InitialLatitude = zgrzewy(biezacy_zgrzew).lat_geo_google
+                InitialLongitude = zgrzewy(biezacy_zgrzew).lng_geo_google
+                InitialMapType = GoogleMapType.Satellite
+
+                ' The page loaded in WebBrowser2 must expose Initialize and AddMarker script
+                ' functions. The map type is passed as an integer.
+                WebBrowser2.Document.InvokeScript("Initialize", New Object() {InitialZoom, InitialLatitude, InitialLongitude, CInt(InitialMapType)})
+
+                addmarker = "1"
+                WebBrowser2.Document.InvokeScript("AddMarker", New Object() {addmarker, InitialLatitude, InitialLongitude})
+
+                ToolStripButton6.Enabled = True
+
+            End If
+        End If
+
+        WykresFast(biezacy_zgrzew)
+
+        If rodzaj_maszyny <> 2 Then
+
+            ToolStripButton2.Enabled = True
+            ToolStripButton5.Enabled = True
+            ToolStripButton7.Enabled = True
+
+            DrukujZgrzewMenuItem.Enabled = True
+            ListaZgrzewowMenuItem.Enabled = True
+            DrukujTekstMenuItem.Enabled = True
+            ZapiszNaDysk_menu.Enabled = True
+
+            ToolStripButton2.Enabled = True
+            ToolStripButton5.Enabled = True
+            ToolStripButton7.Enabled = True
+
+            DateTimePicker1.Enabled = True
+            DateTimePicker2.Enabled = True
+            operator_combo1.Enabled = True
+            budowa_combo1.Enabled = True
+            filtr_zgrzewy_od.Enabled = True
+            filtr_zgrzewy_do.Enabled = True
+            Button3.Enabled = True
+            RadioButton1.Enabled = True
+            RadioButton2.Enabled = True
+            RadioButton3.Enabled = True
+
+            TabControl1.SelectTab(1)
+        Else
+
+            DrukujZgrzewMenuItem.Enabled = False
+            ListaZgrzewowMenuItem.Enabled = False
+            DrukujTekstMenuItem.Enabled = False
+            ZapiszNaDysk_menu.Enabled = False
+
+            ToolStripButton2.Enabled = False
+            ToolStripButton5.Enabled = False
+            ToolStripButton6.Enabled = False
+            ToolStripButton7.Enabled = False
+
+            DateTimePicker1.Enabled = False
+            DateTimePicker2.Enabled = False
+            operator_combo1.Enabled = False
+            budowa_combo1.Enabled = False
+            filtr_zgrzewy_od.Enabled = False
+            filtr_zgrzewy_do.Enabled = False
+            Button3.Enabled = False
+            RadioButton1.Enabled = False
+            RadioButton2.Enabled = False
+            RadioButton3.Enabled = False
+
+            TabControl1.SelectTab(0)
+            TabControl1.TabPages(1).Enabled = False
+            TabPage3.Enabled = False
+        End If
     End Sub
     Private Sub Zapisz_plik_na_dysku()
         ' odczytanyznak - przechowuje jeden znak z calosci_tekstu

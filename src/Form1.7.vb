@@ -54,9 +54,9 @@ Partial Public Class Form1
         e.Graphics.DrawString(aktulne_napisy.wydruk_dataw + b.ToString(), Label1.Font, System.Drawing.Brushes.Black, Rectangle1, format)
         ' The machine line joins the type, serial number and program version after their localized
         ' labels from aktulne_napisy.
-        tekst_nagl = aktulne_napisy.wydruk_zgrzewarka & "   " & typ & aktulne_napisy.wydruk_nrfabryczny & nr_wyrobu & aktulne_napisy.wydruk_wersja & wersja_programu
+        tekst_nagl = aktulne_napisy.wydruk_zgrzewarka & "   " & odczyt.typ & aktulne_napisy.wydruk_nrfabryczny & odczyt.nr_wyrobu & aktulne_napisy.wydruk_wersja & odczyt.wersja_programu
         e.Graphics.DrawString(tekst_nagl, Label1.Font, System.Drawing.Brushes.Black, Rectangle2, format)
-        tekst_nagl = aktulne_napisy.wydruk_inwestor & inwestor & aktulne_napisy.wydruk_wykonawca & wykonawca
+        tekst_nagl = aktulne_napisy.wydruk_inwestor & odczyt.inwestor & aktulne_napisy.wydruk_wykonawca & odczyt.wykonawca
 
         e.Graphics.DrawString(tekst_nagl, Label1.Font, System.Drawing.Brushes.Black, Rectangle3, format)
 
@@ -455,9 +455,10 @@ Partial Public Class Form1
     End Sub
 
 
-    Private Sub operator_combo1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles operator_combo1.SelectedIndexChanged
+    Private Sub operator_combo1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles operator_combo1.SelectedIndexChanged, DateTimePicker1.ValueChanged, DateTimePicker2.ValueChanged, RadioButton1.Click, RadioButton2.Click, RadioButton3.Click
         '-------------------------------------------------------------------------------------------------------------------------------------------------------
         'sortowanie tabeli przy wybraniu konkretnego opeatora
+        'oraz przy zmianie zakresu dat i rodzaju zgrzewow (Fillgrid_eop czyta wszystkie filtry)
 
         '-------------------------------------------------------------------------------------------------------------------------------------------------------
 
@@ -525,7 +526,7 @@ Partial Public Class Form1
     Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click
         'zapisywanie plików konfiguracyjnych
 
-        wsp_temp = alfa
+        dane_plikowe.wsp_temp = alfa
 
         Try
 
@@ -538,9 +539,9 @@ Partial Public Class Form1
                 Write(fich, .PortName, .BaudRate, .DataBits, .Parity, .StopBits)
             End With
             Write(fich, Me.Location.X, Me.Location.Y, Me.Width, Me.Height)
-            Write(fich, wsp_x_mapa, wsp_y_mapa, width_mapa, height_mapa)
-            Write(fich, wsp_temp)
-            Write(fich, gps)
+            Write(fich, dane_plikowe.wsp_x_mapa, dane_plikowe.wsp_y_mapa, dane_plikowe.width_mapa, dane_plikowe.height_mapa)
+            Write(fich, dane_plikowe.wsp_temp)
+            Write(fich, dane_plikowe.gps)
 
             ' FileClose with no arguments closes every file opened with FileOpen.
             FileClose()
@@ -592,9 +593,9 @@ Partial Public Class Form1
 
             If internet_ping Then
 
-                mapa.Location = New Point(wsp_x_mapa, wsp_y_mapa)
-                mapa.Width = width_mapa
-                mapa.Height = height_mapa
+                mapa.Location = New Point(dane_plikowe.wsp_x_mapa, dane_plikowe.wsp_y_mapa)
+                mapa.Width = dane_plikowe.width_mapa
+                mapa.Height = dane_plikowe.height_mapa
                 mapa.Show()
 
             End If
@@ -629,6 +630,8 @@ Partial Public Class Form1
         End If
 
         COMPort.PortName = ToolPortlCombo1.Text
+        rs_speed = ToolSpeedComboBox1.Text
+        COMPort.BaudRate = CInt(rs_speed)
         COMPort.WriteTimeout = 2000
         ' The receive buffer is 16384 bytes.
         COMPort.ReadBufferSize = 16384 '16kB
@@ -775,5 +778,36 @@ Partial Public Class Form1
 
     End Sub
 
+    Private Sub Button3_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+        ' usuniecie filtrow: wszystkie daty, caly zakres zgrzewow, wszyscy operatorzy i budowy, wszystkie wyniki
+        DateTimePicker1.Value = data_tmp_od
+        DateTimePicker2.Value = data_tmp_do
+        filtr_zgrzewy_od.Value = 1
+        filtr_zgrzewy_do.Value = liczba_linii
+        budowa_combo1.Text = budowa_combo1.Items(0)
+        operator_combo1.Text = operator_combo1.Items(0)
+        RadioButton1.Checked = True
+        operator_combo1_SelectedIndexChanged(sender, e)
+    End Sub
+
+    Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox1.CheckedChanged, CheckBox2.CheckedChanged, CheckBox3.CheckedChanged, CheckBox4.CheckedChanged, CheckBox5.CheckedChanged
+        ' wybor przebiegow na wykresie
+        Wykres_U = CheckBox1.Checked
+        Wykres_I = CheckBox2.Checked
+        Wykres_R = CheckBox3.Checked
+        Wykres_T = CheckBox4.Checked
+        Wykres_T1 = CheckBox5.Checked
+        WykresFast(biezacy_zgrzew)
+    End Sub
+
+    Private Sub ToolStripMenuItem4_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem4.Click
+        jezyk = _PL
+        Ustaw_jezyk(jezyk)
+    End Sub
+
+    Private Sub ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem1.Click
+        jezyk = _EN
+        Ustaw_jezyk(jezyk)
+    End Sub
 
 End Class
