@@ -1,3 +1,5 @@
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' Starts Form1 as the program does and answers the dialogs that its jobs open.
 ''' </summary>
@@ -26,23 +28,31 @@ Module Pomoc
 
     ''' <summary>
     ''' Runs akcja, which opens a file dialog, and answers the dialog as a user: the file type
-    ''' typ (1-based, as FilterIndex), the file name plik, then Open or Save.
+    ''' typ (1-based, as FilterIndex), the file name plik, then Open or Save. Any other window
+    ''' that akcja opens modally (a message) is closed; their titles are returned.
     ''' </summary>
-    Public Sub OdpowiedzPlikiem(ByVal akcja As Action, ByVal plik As String, ByVal typ As Integer)
+    Public Function OdpowiedzPlikiem(ByVal akcja As Action, ByVal plik As String, ByVal typ As Integer) As List(Of String)
+        Dim inne As New List(Of String)
         Dim t As New Timer With {.Interval = 100}
         AddHandler t.Tick,
             Sub()
-                Dim okno = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(o) o.Modal AndAlso Kontrolki(o).OfType(Of ComboBox).Count = 2)
-                If okno Is Nothing Then Return
-                t.Stop()
-                Dim combo = Kontrolki(okno).OfType(Of ComboBox).ToList()
-                Dim typy = combo.First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDownList)
-                typy.SelectedIndex = typ - 1
-                combo.First(Function(c) c IsNot typy).Text = plik
-                Kontrolki(okno).OfType(Of Button).First(Function(b) b.Text = "Open" OrElse b.Text = "Save").PerformClick()
+                For Each okno In Application.OpenForms.Cast(Of Form).Where(Function(o) o.Modal).ToList()
+                    Dim combo = Kontrolki(okno).Where(Function(c) c.GetType() Is GetType(ComboBox)).Cast(Of ComboBox).ToList()
+                    If combo.Count = 2 AndAlso plik IsNot Nothing Then
+                        Dim typy = combo.First(Function(c) c.Items.Cast(Of Object).Any(Function(i) CStr(i).Contains("*.")))
+                        typy.SelectedIndex = typ - 1
+                        combo.First(Function(c) c IsNot typy).Text = plik
+                        plik = Nothing
+                        Kontrolki(okno).OfType(Of Button).First(Function(b) b.Text = "Open" OrElse b.Text = "Save").PerformClick()
+                    ElseIf combo.Count = 0 Then
+                        inne.Add(okno.Text)
+                        okno.Close()
+                    End If
+                Next
             End Sub
         t.Start()
         akcja()
         t.Dispose()
-    End Sub
+        Return inne
+    End Function
 End Module
