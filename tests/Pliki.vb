@@ -6,7 +6,7 @@ Public Class Pliki
     <Fact>
     Public Sub Czytaj_z_dysku_EOPx_tekst_do_tabeli_i_wykresu()
         Using f = NowyForm1()
-            Dim okna = OdpowiedzPlikiem(Sub() f.ToolStripButton4.PerformClick(), Path.Combine(Dane, "eopx.txt"), 3)
+            Dim okna = Odpowiedz(Sub() f.ToolStripButton4.PerformClick(), Path.Combine(Dane, "eopx.txt"), 3)
             Assert.Empty(okna)
             Dim w = Wiersze(f)
             Assert.Equal(3, w.Count)
@@ -24,7 +24,7 @@ Public Class Pliki
     <Fact>
     Public Sub Czytaj_z_dysku_EOPe_kmt()
         Using f = NowyForm1()
-            OdpowiedzPlikiem(Sub() f.ToolStripMenuItem3.PerformClick(), Path.Combine(Dane, "eope.kmt"), 2)
+            Odpowiedz(Sub() f.ToolStripMenuItem3.PerformClick(), Path.Combine(Dane, "eope.kmt"), 2)
             Dim w = Wiersze(f)
             Assert.Equal(2, w.Count)
             Assert.Equal({"1", "NOWAK", "LEGNICA", "AUTO", "19.05.24", "12:30", "PROD1", "MUFA", "110", "1.25"}, Enumerable.Range(0, 10).Select(Function(k) CStr(w(0).Cells(k).Value)))
@@ -38,7 +38,7 @@ Public Class Pliki
     <Fact>
     Public Sub Czytaj_z_dysku_kms_odszyfrowuje()
         Using f = NowyForm1()
-            OdpowiedzPlikiem(Sub() f.ToolStripButton4.PerformClick(), Path.Combine(Dane, "eopx.kms"), 1)
+            Odpowiedz(Sub() f.ToolStripButton4.PerformClick(), Path.Combine(Dane, "eopx.kms"), 1)
             Assert.Equal(File.ReadAllText(Path.Combine(Dane, "eopx.txt")), f.TextBox1.Text)
             Assert.Equal(3, Wiersze(f).Count)
         End Using
@@ -51,17 +51,17 @@ Public Class Pliki
         File.Delete(kms)
         File.Delete(txt)
         Using f = NowyForm1()
-            OdpowiedzPlikiem(Sub() f.ToolStripButton4.PerformClick(), Path.Combine(Dane, "eopx.txt"), 3)
+            Odpowiedz(Sub() f.ToolStripButton4.PerformClick(), Path.Combine(Dane, "eopx.txt"), 3)
             Dim tekst = f.TextBox1.Text
             Dim komorki = Function() String.Join("|", Wiersze(f).SelectMany(Function(w) w.Cells.Cast(Of DataGridViewCell).Select(Function(c) CStr(c.Value))))
             Dim przed = komorki()
-            OdpowiedzPlikiem(Sub() f.ToolStripButton2.PerformClick(), kms, 1)
-            OdpowiedzPlikiem(Sub() f.ZapiszNaDysk_menu.PerformClick(), txt, 3)
+            Odpowiedz(Sub() f.ToolStripButton2.PerformClick(), kms, 1)
+            Odpowiedz(Sub() f.ZapiszNaDysk_menu.PerformClick(), txt, 3)
             Assert.NotEqual(tekst, File.ReadAllText(kms))
-            OdpowiedzPlikiem(Sub() f.ToolStripButton4.PerformClick(), kms, 1)
+            Odpowiedz(Sub() f.ToolStripButton4.PerformClick(), kms, 1)
             Assert.Equal(tekst, f.TextBox1.Text)
             Assert.Equal(przed, komorki())
-            OdpowiedzPlikiem(Sub() f.ToolStripButton4.PerformClick(), txt, 3)
+            Odpowiedz(Sub() f.ToolStripButton4.PerformClick(), txt, 3)
             Assert.Equal(przed, komorki())
         End Using
         File.Delete(kms)
@@ -73,7 +73,7 @@ Public Class Pliki
         Dim plik = Path.Combine(Path.GetTempPath(), "talmetec_inny.txt")
         File.WriteAllText(plik, "Inny plik" & vbTab & "tekst" & vbCrLf & "linia" & vbCrLf)
         Using f = NowyForm1()
-            Dim okna = OdpowiedzPlikiem(Sub() f.ToolStripButton4.PerformClick(), plik, 4)
+            Dim okna = Odpowiedz(Sub() f.ToolStripButton4.PerformClick(), plik, 4)
             Assert.Empty(okna)
             Assert.StartsWith("Inny plik", f.TextBox1.Text)
             Assert.Empty(Wiersze(f))

@@ -1,10 +1,4 @@
 Public Class Wybor
-    Private Shared Function Wczytany() As talmetec.Form1
-        Dim f = NowyForm1()
-        OdpowiedzPlikiem(Sub() f.ToolStripButton4.PerformClick(), Path.Combine(Dane, "eopx.txt"), 3)
-        Return f
-    End Function
-
     Private Shared Function Numery(ByVal f As talmetec.Form1) As String
         Return String.Join(",", f.DataGridView1.Rows.Cast(Of DataGridViewRow).Where(Function(w) Not w.IsNewRow).Select(Function(w) w.Cells(0).Value))
     End Function
@@ -15,7 +9,7 @@ Public Class Wybor
 
     <Fact>
     Public Sub Wybrany_wiersz_rysuje_przebiegi_swojego_zgrzewu()
-        Using f = Wczytany()
+        Using f = Wczytany("eopx.txt", 3)
             f.DataGridView1.CurrentCell = f.DataGridView1.Rows(2).Cells(0)
             Assert.Equal(3, f.biezacy_zgrzew)
             Assert.Equal(4, f.Chart1.Series("T[C]").Points.Count)
@@ -25,7 +19,7 @@ Public Class Wybor
 
     <Fact>
     Public Sub Pola_wyboru_wlaczaja_i_wylaczaja_przebiegi()
-        Using f = Wczytany()
+        Using f = Wczytany("eopx.txt", 3)
             f.CheckBox1.Checked = True
             f.CheckBox4.Checked = False
             Assert.True(f.Chart1.Series("U[V]").Enabled)
@@ -40,7 +34,7 @@ Public Class Wybor
 
     <Fact>
     Public Sub Filtry_zawezaja_tabele_a_usun_filtry_przywraca()
-        Using f = Wczytany()
+        Using f = Wczytany("eopx.txt", 3)
             Assert.Equal("1,2,3", Numery(f))
             f.operator_combo1.SelectedItem = "NOWAK"
             Assert.Equal("2", Numery(f))
