@@ -117,7 +117,7 @@ Partial Public Class Form1
         Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Plik, Me.DrukujToolStripMenuItem})
         Me.MenuStrip1.Location = New System.Drawing.Point(0, 0)
         Me.MenuStrip1.Name = "MenuStrip1"
-        Me.MenuStrip1.Size = New System.Drawing.Size(1200, 24)
+        Me.MenuStrip1.Size = New System.Drawing.Size(1050, 24)
         Me.MenuStrip1.TabIndex = 0
         Me.MenuStrip1.Text = "MenuStrip1"
         '
@@ -179,7 +179,7 @@ Partial Public Class Form1
         Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripButton1, Me.ToolStripSeparator1, Me.ToolStripButton3, Me.ToolStripButton4, Me.ToolStripButton2, Me.ToolStripSeparator2, Me.ToolStripButton7, Me.ToolStripButton5, Me.ToolStripButton6, Me.ToolStripSeparator3, Me.ToolStripLabel1, Me.ToolPortlCombo1, Me.ToolSpeedComboBox1, Me.ToolStripDropDownButton1})
         Me.ToolStrip1.Location = New System.Drawing.Point(0, 24)
         Me.ToolStrip1.Name = "ToolStrip1"
-        Me.ToolStrip1.Size = New System.Drawing.Size(1200, 25)
+        Me.ToolStrip1.Size = New System.Drawing.Size(1050, 25)
         Me.ToolStrip1.TabIndex = 1
         Me.ToolStrip1.Text = "ToolStrip1"
         '
@@ -249,12 +249,12 @@ Partial Public Class Form1
         'ToolPortlCombo1
         '
         Me.ToolPortlCombo1.Name = "ToolPortlCombo1"
-        Me.ToolPortlCombo1.Size = New System.Drawing.Size(121, 25)
+        Me.ToolPortlCombo1.Size = New System.Drawing.Size(100, 25)
         '
         'ToolSpeedComboBox1
         '
         Me.ToolSpeedComboBox1.Name = "ToolSpeedComboBox1"
-        Me.ToolSpeedComboBox1.Size = New System.Drawing.Size(90, 25)
+        Me.ToolSpeedComboBox1.Size = New System.Drawing.Size(70, 25)
         '
         'ToolStripDropDownButton1
         '
@@ -279,16 +279,16 @@ Partial Public Class Form1
         'StatusStrip1
         '
         Me.StatusStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripStatusLabel1, Me.ToolStripStatusLabel2})
-        Me.StatusStrip1.Location = New System.Drawing.Point(0, 878)
+        Me.StatusStrip1.Location = New System.Drawing.Point(0, 818)
         Me.StatusStrip1.Name = "StatusStrip1"
-        Me.StatusStrip1.Size = New System.Drawing.Size(1200, 22)
+        Me.StatusStrip1.Size = New System.Drawing.Size(1050, 22)
         Me.StatusStrip1.TabIndex = 2
         Me.StatusStrip1.Text = "StatusStrip1"
         '
         'ToolStripStatusLabel1
         '
         Me.ToolStripStatusLabel1.Name = "ToolStripStatusLabel1"
-        Me.ToolStripStatusLabel1.Size = New System.Drawing.Size(1036, 17)
+        Me.ToolStripStatusLabel1.Size = New System.Drawing.Size(886, 17)
         Me.ToolStripStatusLabel1.Spring = True
         Me.ToolStripStatusLabel1.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
@@ -305,7 +305,7 @@ Partial Public Class Form1
         Me.TabControl1.Location = New System.Drawing.Point(12, 56)
         Me.TabControl1.Name = "TabControl1"
         Me.TabControl1.SelectedIndex = 0
-        Me.TabControl1.Size = New System.Drawing.Size(785, 480)
+        Me.TabControl1.Size = New System.Drawing.Size(690, 480)
         Me.TabControl1.TabIndex = 3
         '
         'TabPage1
@@ -314,7 +314,7 @@ Partial Public Class Form1
         Me.TabPage1.Location = New System.Drawing.Point(4, 22)
         Me.TabPage1.Name = "TabPage1"
         Me.TabPage1.Padding = New System.Windows.Forms.Padding(3)
-        Me.TabPage1.Size = New System.Drawing.Size(777, 454)
+        Me.TabPage1.Size = New System.Drawing.Size(682, 454)
         Me.TabPage1.TabIndex = 0
         Me.TabPage1.UseVisualStyleBackColor = True
         '
@@ -326,7 +326,7 @@ Partial Public Class Form1
         Me.TextBox1.Multiline = True
         Me.TextBox1.Name = "TextBox1"
         Me.TextBox1.ScrollBars = System.Windows.Forms.ScrollBars.Both
-        Me.TextBox1.Size = New System.Drawing.Size(771, 448)
+        Me.TextBox1.Size = New System.Drawing.Size(676, 448)
         Me.TextBox1.TabIndex = 0
         Me.TextBox1.WordWrap = False
         '
@@ -342,7 +342,7 @@ Partial Public Class Form1
         Me.TabPage2.Location = New System.Drawing.Point(4, 22)
         Me.TabPage2.Name = "TabPage2"
         Me.TabPage2.Padding = New System.Windows.Forms.Padding(3)
-        Me.TabPage2.Size = New System.Drawing.Size(777, 454)
+        Me.TabPage2.Size = New System.Drawing.Size(682, 454)
         Me.TabPage2.TabIndex = 1
         Me.TabPage2.UseVisualStyleBackColor = True
         '
@@ -367,7 +367,7 @@ Partial Public Class Form1
         Me.Chart1.Series.Add(Series3)
         Me.Chart1.Series.Add(Series4)
         Me.Chart1.Series.Add(Series5)
-        Me.Chart1.Size = New System.Drawing.Size(765, 410)
+        Me.Chart1.Size = New System.Drawing.Size(670, 410)
         Me.Chart1.TabIndex = 0
         Me.Chart1.Text = "Chart1"
         '
@@ -434,7 +434,7 @@ Partial Public Class Form1
         Me.TabPage3.Controls.Add(Me.WebBrowser2)
         Me.TabPage3.Location = New System.Drawing.Point(4, 22)
         Me.TabPage3.Name = "TabPage3"
-        Me.TabPage3.Size = New System.Drawing.Size(777, 454)
+        Me.TabPage3.Size = New System.Drawing.Size(682, 454)
         Me.TabPage3.TabIndex = 2
         Me.TabPage3.UseVisualStyleBackColor = True
         '
@@ -444,7 +444,7 @@ Partial Public Class Form1
         Me.WebBrowser2.Location = New System.Drawing.Point(0, 0)
         Me.WebBrowser2.MinimumSize = New System.Drawing.Size(20, 20)
         Me.WebBrowser2.Name = "WebBrowser2"
-        Me.WebBrowser2.Size = New System.Drawing.Size(777, 454)
+        Me.WebBrowser2.Size = New System.Drawing.Size(682, 454)
         Me.WebBrowser2.TabIndex = 0
         '
         'DataGridView1
@@ -459,7 +459,7 @@ Partial Public Class Form1
         Me.DataGridView1.Name = "DataGridView1"
         Me.DataGridView1.ReadOnly = True
         Me.DataGridView1.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
-        Me.DataGridView1.Size = New System.Drawing.Size(1176, 330)
+        Me.DataGridView1.Size = New System.Drawing.Size(1026, 270)
         Me.DataGridView1.TabIndex = 4
         '
         'GroupBox2
@@ -468,9 +468,9 @@ Partial Public Class Form1
         Me.GroupBox2.Controls.Add(Me.operator_combo1)
         Me.GroupBox2.Controls.Add(Me.Label8)
         Me.GroupBox2.Controls.Add(Me.budowa_combo1)
-        Me.GroupBox2.Location = New System.Drawing.Point(810, 56)
+        Me.GroupBox2.Location = New System.Drawing.Point(712, 56)
         Me.GroupBox2.Name = "GroupBox2"
-        Me.GroupBox2.Size = New System.Drawing.Size(378, 90)
+        Me.GroupBox2.Size = New System.Drawing.Size(326, 90)
         Me.GroupBox2.TabIndex = 5
         Me.GroupBox2.TabStop = False
         '
@@ -488,7 +488,7 @@ Partial Public Class Form1
         Me.operator_combo1.FormattingEnabled = True
         Me.operator_combo1.Location = New System.Drawing.Point(90, 22)
         Me.operator_combo1.Name = "operator_combo1"
-        Me.operator_combo1.Size = New System.Drawing.Size(270, 21)
+        Me.operator_combo1.Size = New System.Drawing.Size(226, 21)
         Me.operator_combo1.TabIndex = 1
         '
         'Label8
@@ -505,7 +505,7 @@ Partial Public Class Form1
         Me.budowa_combo1.FormattingEnabled = True
         Me.budowa_combo1.Location = New System.Drawing.Point(90, 54)
         Me.budowa_combo1.Name = "budowa_combo1"
-        Me.budowa_combo1.Size = New System.Drawing.Size(270, 21)
+        Me.budowa_combo1.Size = New System.Drawing.Size(226, 21)
         Me.budowa_combo1.TabIndex = 3
         '
         'GroupBox3
@@ -514,9 +514,9 @@ Partial Public Class Form1
         Me.GroupBox3.Controls.Add(Me.DateTimePicker1)
         Me.GroupBox3.Controls.Add(Me.Label12)
         Me.GroupBox3.Controls.Add(Me.DateTimePicker2)
-        Me.GroupBox3.Location = New System.Drawing.Point(810, 152)
+        Me.GroupBox3.Location = New System.Drawing.Point(712, 152)
         Me.GroupBox3.Name = "GroupBox3"
-        Me.GroupBox3.Size = New System.Drawing.Size(378, 90)
+        Me.GroupBox3.Size = New System.Drawing.Size(326, 90)
         Me.GroupBox3.TabIndex = 6
         Me.GroupBox3.TabStop = False
         '
@@ -530,9 +530,9 @@ Partial Public Class Form1
         '
         'DateTimePicker1
         '
-        Me.DateTimePicker1.Location = New System.Drawing.Point(130, 22)
+        Me.DateTimePicker1.Location = New System.Drawing.Point(110, 22)
         Me.DateTimePicker1.Name = "DateTimePicker1"
-        Me.DateTimePicker1.Size = New System.Drawing.Size(230, 20)
+        Me.DateTimePicker1.Size = New System.Drawing.Size(206, 20)
         Me.DateTimePicker1.TabIndex = 1
         '
         'Label12
@@ -545,9 +545,9 @@ Partial Public Class Form1
         '
         'DateTimePicker2
         '
-        Me.DateTimePicker2.Location = New System.Drawing.Point(130, 54)
+        Me.DateTimePicker2.Location = New System.Drawing.Point(110, 54)
         Me.DateTimePicker2.Name = "DateTimePicker2"
-        Me.DateTimePicker2.Size = New System.Drawing.Size(230, 20)
+        Me.DateTimePicker2.Size = New System.Drawing.Size(206, 20)
         Me.DateTimePicker2.TabIndex = 3
         '
         'GroupBox4
@@ -556,9 +556,9 @@ Partial Public Class Form1
         Me.GroupBox4.Controls.Add(Me.filtr_zgrzewy_od)
         Me.GroupBox4.Controls.Add(Me.Label10)
         Me.GroupBox4.Controls.Add(Me.filtr_zgrzewy_do)
-        Me.GroupBox4.Location = New System.Drawing.Point(810, 248)
+        Me.GroupBox4.Location = New System.Drawing.Point(712, 248)
         Me.GroupBox4.Name = "GroupBox4"
-        Me.GroupBox4.Size = New System.Drawing.Size(378, 60)
+        Me.GroupBox4.Size = New System.Drawing.Size(326, 60)
         Me.GroupBox4.TabIndex = 7
         Me.GroupBox4.TabStop = False
         '
@@ -574,22 +574,22 @@ Partial Public Class Form1
         '
         Me.filtr_zgrzewy_od.Location = New System.Drawing.Point(90, 22)
         Me.filtr_zgrzewy_od.Name = "filtr_zgrzewy_od"
-        Me.filtr_zgrzewy_od.Size = New System.Drawing.Size(80, 20)
+        Me.filtr_zgrzewy_od.Size = New System.Drawing.Size(70, 20)
         Me.filtr_zgrzewy_od.TabIndex = 1
         '
         'Label10
         '
         Me.Label10.AutoSize = True
-        Me.Label10.Location = New System.Drawing.Point(190, 26)
+        Me.Label10.Location = New System.Drawing.Point(175, 26)
         Me.Label10.Name = "Label10"
         Me.Label10.Size = New System.Drawing.Size(30, 13)
         Me.Label10.TabIndex = 2
         '
         'filtr_zgrzewy_do
         '
-        Me.filtr_zgrzewy_do.Location = New System.Drawing.Point(230, 22)
+        Me.filtr_zgrzewy_do.Location = New System.Drawing.Point(215, 22)
         Me.filtr_zgrzewy_do.Name = "filtr_zgrzewy_do"
-        Me.filtr_zgrzewy_do.Size = New System.Drawing.Size(80, 20)
+        Me.filtr_zgrzewy_do.Size = New System.Drawing.Size(70, 20)
         Me.filtr_zgrzewy_do.TabIndex = 3
         '
         'GroupBox1
@@ -597,9 +597,9 @@ Partial Public Class Form1
         Me.GroupBox1.Controls.Add(Me.RadioButton1)
         Me.GroupBox1.Controls.Add(Me.RadioButton2)
         Me.GroupBox1.Controls.Add(Me.RadioButton3)
-        Me.GroupBox1.Location = New System.Drawing.Point(810, 314)
+        Me.GroupBox1.Location = New System.Drawing.Point(712, 314)
         Me.GroupBox1.Name = "GroupBox1"
-        Me.GroupBox1.Size = New System.Drawing.Size(378, 60)
+        Me.GroupBox1.Size = New System.Drawing.Size(326, 60)
         Me.GroupBox1.TabIndex = 8
         Me.GroupBox1.TabStop = False
         '
@@ -616,7 +616,7 @@ Partial Public Class Form1
         'RadioButton2
         '
         Me.RadioButton2.AutoSize = True
-        Me.RadioButton2.Location = New System.Drawing.Point(130, 26)
+        Me.RadioButton2.Location = New System.Drawing.Point(110, 26)
         Me.RadioButton2.Name = "RadioButton2"
         Me.RadioButton2.Size = New System.Drawing.Size(80, 17)
         Me.RadioButton2.TabIndex = 1
@@ -625,7 +625,7 @@ Partial Public Class Form1
         'RadioButton3
         '
         Me.RadioButton3.AutoSize = True
-        Me.RadioButton3.Location = New System.Drawing.Point(250, 26)
+        Me.RadioButton3.Location = New System.Drawing.Point(210, 26)
         Me.RadioButton3.Name = "RadioButton3"
         Me.RadioButton3.Size = New System.Drawing.Size(90, 17)
         Me.RadioButton3.TabIndex = 2
@@ -633,7 +633,7 @@ Partial Public Class Form1
         '
         'Button3
         '
-        Me.Button3.Location = New System.Drawing.Point(810, 384)
+        Me.Button3.Location = New System.Drawing.Point(712, 384)
         Me.Button3.Name = "Button3"
         Me.Button3.Size = New System.Drawing.Size(150, 28)
         Me.Button3.TabIndex = 9
@@ -642,33 +642,33 @@ Partial Public Class Form1
         'Label13
         '
         Me.Label13.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(238, Byte))
-        Me.Label13.Location = New System.Drawing.Point(810, 430)
+        Me.Label13.Location = New System.Drawing.Point(712, 430)
         Me.Label13.Name = "Label13"
-        Me.Label13.Size = New System.Drawing.Size(378, 25)
+        Me.Label13.Size = New System.Drawing.Size(326, 25)
         Me.Label13.TabIndex = 10
         Me.Label13.Visible = False
         '
         'Label1
         '
-        Me.Label1.Location = New System.Drawing.Point(810, 460)
+        Me.Label1.Location = New System.Drawing.Point(712, 460)
         Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(378, 16)
+        Me.Label1.Size = New System.Drawing.Size(326, 16)
         Me.Label1.TabIndex = 11
         Me.Label1.Visible = False
         '
         'TextBox2
         '
-        Me.TextBox2.Location = New System.Drawing.Point(810, 490)
+        Me.TextBox2.Location = New System.Drawing.Point(712, 490)
         Me.TextBox2.Name = "TextBox2"
-        Me.TextBox2.Size = New System.Drawing.Size(180, 20)
+        Me.TextBox2.Size = New System.Drawing.Size(150, 20)
         Me.TextBox2.TabIndex = 12
         Me.TextBox2.Visible = False
         '
         'TextBox3
         '
-        Me.TextBox3.Location = New System.Drawing.Point(1008, 490)
+        Me.TextBox3.Location = New System.Drawing.Point(868, 490)
         Me.TextBox3.Name = "TextBox3"
-        Me.TextBox3.Size = New System.Drawing.Size(180, 20)
+        Me.TextBox3.Size = New System.Drawing.Size(150, 20)
         Me.TextBox3.TabIndex = 13
         Me.TextBox3.Visible = False
         '
@@ -702,7 +702,7 @@ Partial Public Class Form1
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(1200, 900)
+        Me.ClientSize = New System.Drawing.Size(1050, 840)
         Me.Controls.Add(Me.TextBox3)
         Me.Controls.Add(Me.TextBox2)
         Me.Controls.Add(Me.Label1)

@@ -15,11 +15,12 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         Implements Global.System.ComponentModel.ISupportInitialize
 
         Public ReadOnly Property ChartAreas As New ChartAreaCollection
-        Public ReadOnly Property Series As New SeriesCollection
+        Public ReadOnly Property Series As SeriesCollection
         Public ReadOnly Property Printing As PrintingManager
 
         Public Sub New()
             Printing = New PrintingManager(Me)
+            Series = New SeriesCollection(Me)
             SetStyle(ControlStyles.OptimizedDoubleBuffer Or ControlStyles.ResizeRedraw, True)
             BackColor = Color.White
         End Sub
@@ -89,11 +90,32 @@ Namespace System.Windows.Forms.DataVisualization.Charting
     End Class
 
     Public Class Series
+        Friend Wykres As Chart
+        Private wlaczona As Boolean = True
+
         Public Property Name As String
         Public Property ChartType As SeriesChartType = SeriesChartType.Line
-        Public Property Enabled As Boolean = True
         Public Property IsValueShownAsLabel As Boolean
-        Public ReadOnly Property Points As New DataPointCollection
+        Public ReadOnly Property Points As DataPointCollection
+
+        Public Sub New()
+            Points = New DataPointCollection(Me)
+        End Sub
+
+        Public Property Enabled As Boolean
+            Get
+                Return wlaczona
+            End Get
+            Set(ByVal value As Boolean)
+                wlaczona = value
+                Odswiez()
+            End Set
+        End Property
+
+        ' A change to what the chart shows redraws it, as the real chart does.
+        Friend Sub Odswiez()
+            If Wykres IsNot Nothing Then Wykres.Invalidate()
+        End Sub
     End Class
 
     Public Class DataPoint
@@ -103,6 +125,21 @@ Namespace System.Windows.Forms.DataVisualization.Charting
 
     Public Class DataPointCollection
         Inherits Collection(Of DataPoint)
+        Private ReadOnly seria As Series
+
+        Friend Sub New(ByVal series As Series)
+            seria = series
+        End Sub
+
+        Protected Overrides Sub InsertItem(ByVal index As Integer, ByVal item As DataPoint)
+            MyBase.InsertItem(index, item)
+            seria.Odswiez()
+        End Sub
+
+        Protected Overrides Sub ClearItems()
+            MyBase.ClearItems()
+            seria.Odswiez()
+        End Sub
 
         Public Function AddXY(ByVal xValue As Object, ByVal yValue As Object) As Integer
             Add(New DataPoint With {.XValue = Convert.ToDouble(xValue), .YValues = {Convert.ToDouble(yValue)}})
@@ -126,6 +163,16 @@ Namespace System.Windows.Forms.DataVisualization.Charting
 
     Public Class SeriesCollection
         Inherits Collection(Of Series)
+        Private ReadOnly wykres As Chart
+
+        Friend Sub New(ByVal chart As Chart)
+            wykres = chart
+        End Sub
+
+        Protected Overrides Sub InsertItem(ByVal index As Integer, ByVal item As Series)
+            item.Wykres = wykres
+            MyBase.InsertItem(index, item)
+        End Sub
 
         Default Public Overloads ReadOnly Property Item(ByVal name As String) As Series
             Get
