@@ -25,8 +25,11 @@ Public Class Port
             Assert.False(port.IsOpen)
             Return f
         Finally
-            If Not welder.HasExited Then welder.Kill()
-            welder.WaitForExit()
+            ' socat ends, and removes its link, once the program has closed the port.
+            If Not welder.WaitForExit(15000) Then
+                welder.Kill()
+                File.Delete("/dev/ttyUSB0")
+            End If
         End Try
     End Function
 
