@@ -56,7 +56,7 @@ Public Class Druk
 
     <Fact>
     Public Sub Raport_zgrzewu_na_papier_drukarki_PDF()
-        Dim katalog = Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF")
+        Dim katalog = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
         Dim przed = If(Directory.Exists(katalog), Directory.GetFiles(katalog).Length, 0)
         Using f = Wczytany("eopx.txt", 3)
             f.PrintDocument1.Print()
