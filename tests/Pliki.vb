@@ -1,8 +1,4 @@
 Public Class Pliki
-    Private Shared Function Wiersze(ByVal f As talmetec.Form1) As List(Of DataGridViewRow)
-        Return f.DataGridView1.Rows.Cast(Of DataGridViewRow).Where(Function(w) Not w.IsNewRow).ToList()
-    End Function
-
     <Fact>
     Public Sub Czytaj_z_dysku_EOPx_tekst_do_tabeli_i_wykresu()
         Using f = NowyForm1()

@@ -19,6 +19,13 @@ Module Pomoc
         Return f
     End Function
 
+    ''' <summary>
+    ''' The grid's weld rows, without the empty new row at its end.
+    ''' </summary>
+    Public Function Wiersze(ByVal f As talmetec.Form1) As List(Of DataGridViewRow)
+        Return f.DataGridView1.Rows.Cast(Of DataGridViewRow).Where(Function(w) Not w.IsNewRow).ToList()
+    End Function
+
     Public Sub Czekaj(ByVal warunek As Func(Of Boolean), Optional ByVal sekundy As Integer = 20)
         Dim koniec = DateTime.Now.AddSeconds(sekundy)
         Do Until warunek() OrElse DateTime.Now > koniec

@@ -21,7 +21,7 @@ Public Class Port
             Dim wywolaj = GetType(IO.Ports.SerialPort).GetMethod("OnDataReceived", Ukryte, Nothing, {zdarzenie.GetType()}, Nothing)
             Dim watek As New Threading.Thread(Sub() wywolaj.Invoke(port, {zdarzenie}))
             watek.Start()
-            Czekaj(Function() f.DataGridView1.Rows.Cast(Of DataGridViewRow).Count(Function(w) Not w.IsNewRow) = 3)
+            Czekaj(Function() Wiersze(f).Count = 3)
             Assert.False(port.IsOpen)
             Return f
         Finally

@@ -1,6 +1,6 @@
 Public Class Wybor
     Private Shared Function Numery(ByVal f As talmetec.Form1) As String
-        Return String.Join(",", f.DataGridView1.Rows.Cast(Of DataGridViewRow).Where(Function(w) Not w.IsNewRow).Select(Function(w) w.Cells(0).Value))
+        Return String.Join(",", Wiersze(f).Select(Function(w) w.Cells(0).Value))
     End Function
 
     Private Shared Sub Kliknij(ByVal c As Control)
