@@ -198,9 +198,8 @@ Partial Public Class Form1
         ' PrintPage splits TextBox1 the same way, so the startRow indexes computed here must point
         ' into that array.
         Dim linie_tekstu As String() = Split(TextBox1.Text, vbCrLf, 1000)
-        ' ile_linii is two less than the line count, and the loop below stops at ile_linii - 2.
-        ' For example, 10 lines give an upper bound of 9, ile_linii 8 and gridRow 0..6, so 7 lines
-        ' are paged.
+        ' The last piece is the empty one after the final line break (or Display1's "koniec"),
+        ' so ile_linii is the index of the last line, and gridRow 0..ile_linii pages every line.
         Dim ile_linii As Integer = (linie_tekstu.GetUpperBound(0) - 1)
 
 
@@ -240,7 +239,7 @@ Partial Public Class Form1
         ile_wierszy = 0
         ile_wydrukowanych_wierszy = 0
         wysokosc_wiersza = DataGridView1.ColumnHeadersHeight
-        For gridRow = 0 To ile_linii - 2 ' ile stron w pionie
+        For gridRow = 0 To ile_linii ' ile stron w pionie
 
             ' Text lines, 14 units each, are fitted against pageWidth starting after the column
             ' header height. The strict comparison makes a line that would reach the edge go to
@@ -273,7 +272,7 @@ Partial Public Class Form1
 
             ' On the last line, pages of the final band that are still at rows = 0 receive the
             ' remaining count. Without this the last lines would not print.
-            If gridRow = ile_linii - 2 Then ' sprawdzenie czy jest cos na koncu wierszy
+            If gridRow = ile_linii Then ' sprawdzenie czy jest cos na koncu wierszy
                 For temp_row = 0 To maxPagesWide - 1
                     If pages.Item(ile_wierszy + temp_row).rows = 0 Then
                         pages.Item(ile_wierszy + temp_row) = New pageDetails With {.columns = pages.Item(ile_wierszy + temp_row).columns, .rows = ile_wydrukowanych_wierszy, .startCol = pages.Item(ile_wierszy + temp_row).startCol, .startRow = pages.Item(ile_wierszy + temp_row).startRow}
@@ -330,7 +329,7 @@ Partial Public Class Form1
         format.LineAlignment = StringAlignment.Center
 
         linie_tekstu = Split(TextBox1.Text, vbCrLf, 1000)
-        ' ile_linii is computed the same way as in BeginPrint. The pages use indexes below it.
+        ' ile_linii is computed the same way as in BeginPrint. The pages use indexes up to it.
         Dim ile_linii As Integer = (linie_tekstu.GetUpperBound(0) - 1)
 
         format.Alignment = StringAlignment.Near

@@ -29,6 +29,25 @@ Public Class Druk
         Return -1
     End Function
 
+    ''' <summary>
+    ''' The lines of text that a Print text page shows: each 14-unit box from the first line's top
+    ''' down to the first empty one, as a string of its dark pixels.
+    ''' </summary>
+    Private Shared Function Linie(ByVal strona As Bitmap, ByVal gora As Integer) As List(Of String)
+        Dim wynik As New List(Of String)
+        For y = gora To strona.Height - 14 Step 14
+            Dim linia As New Text.StringBuilder
+            For yy = y To y + 13
+                For x = 0 To strona.Width - 1
+                    linia.Append(If(Czarny(strona.GetPixel(x, yy)), "1"c, "0"c))
+                Next
+            Next
+            If Not linia.ToString().Contains("1") Then Exit For
+            wynik.Add(linia.ToString())
+        Next
+        Return wynik
+    End Function
+
     Private Shared ReadOnly Czarny As Func(Of Color, Boolean) = Function(c) c.R < 80 AndAlso c.G < 80 AndAlso c.B < 80
     Private Shared ReadOnly Czerwony As Func(Of Color, Boolean) = Function(c) c.R > 200 AndAlso c.G < 90 AndAlso c.B < 90
     Private Shared ReadOnly Pomaranczowy As Func(Of Color, Boolean) = Function(c) c.R > 200 AndAlso c.G > 100 AndAlso c.G < 180 AndAlso c.B < 80
@@ -80,8 +99,9 @@ Public Class Druk
     Public Sub Drukuj_tekst_stronicuje_linie_tekstu()
         Using f = Wczytany("eopx.txt", 3)
             Dim strony = Podglad(Sub() f.DrukujTekstMenuItem.PerformClick())
-            Assert.NotEmpty(strony)
-            Assert.NotEqual(-1, Gorny(strony(0), Czarny))
+            Dim gora = 40 + f.Label13.Height + f.DataGridView1.ColumnHeadersHeight + 10
+            Dim pokazane = strony.SelectMany(Function(s) Linie(s, gora)).Distinct().Count()
+            Assert.Equal(File.ReadAllLines(Path.Combine(Dane, "eopx.txt")).Length, pokazane)
         End Using
     End Sub
 
