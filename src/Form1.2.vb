@@ -45,9 +45,9 @@ Partial Public Class Form1
         napisy(1).filesave = "Pliki szyfrowane (*.kms)|*.kms|Pliki zgrzewarki (*.kmt)|*.kmt|Pliki tekstowe (*.txt)|*.txt|All Files (*.*)|*.*"
         napisy(2).filesave = "Encrypted files (*.kms)|*.kms|Welder files (*.kmt)|*.kmt|Text files (*.txt)|*.txt|All Files (*.*)|*.*"
 
-        napisy(1).otworzplik = "Zapisz plik"
+        napisy(1).otworzplik = "Wybierz plik"
         napisy(2).otworzplik = "Open File"
-        napisy(1).zapiszplik = "Wybierz plik"
+        napisy(1).zapiszplik = "Zapisz plik"
         napisy(2).zapiszplik = "Open File"
         napisy(1).bladodczytu = "Błąd odczytu pliku"
         napisy(2).bladodczytu = "Error reading file"

@@ -33,12 +33,13 @@ Partial Public Class Form1
                     Case Else
                         ' The shift alternates 2, 3, 2, 3, starting with 2. indekser is local, so
                         ' the alternation restarts with every DataReceived call. Example: bytes
-                        ' 70, 71 become chars 68, 68.
+                        ' 70, 71 become chars 68, 68. A byte below the shift wraps round as a byte
+                        ' does, e.g. byte 1 shifted by 3 gives char 254.
                         If indekser = True Then
-                            xxx = xxx + Chr(x - 3)
+                            xxx = xxx + Chr((x - 3) And 255)
                             indekser = False
                         Else
-                            xxx = xxx + Chr(x - 2)
+                            xxx = xxx + Chr((x - 2) And 255)
                             indekser = True
                         End If
                         xx = xx & Chr(x)
@@ -127,7 +128,7 @@ Partial Public Class Form1
                 Else
                     Stary_program = False
                 End If
-                If wersja_prog > 1.1115 Then
+                If wersja_prog > 1.1115F Then
                     Nowy_program1116 = True
                 Else
                     Nowy_program1116 = False

@@ -78,11 +78,12 @@ Partial Public Class Form1
 
             Czytaj_linie(j, oddzieleni(j))
 
-            ' i moves to j only when the line has more than 3 fields. A shorter line leaves i on
-            ' the previous weld (or 0 before the first one), and the steps below run again on that
-            ' index.
+            ' i moves to j only when the line has more than 3 fields. A shorter line is skipped,
+            ' so the steps below never run again on the previous weld and erase its readings.
             If liczba_pol > 3 Then
                 i = j
+            Else
+                Continue For
             End If
 
             Wspolrzedne_google(i)
@@ -307,41 +308,40 @@ Partial Public Class Form1
 
             Select Case otwieraczplik.FilterIndex
                 Case 1
-                    Dim czytanie As IO.BinaryReader
-                    czytanie = New IO.BinaryReader(System.IO.File.Open(nazwa_pliku_pelna, System.IO.FileMode.Open))
+                    Using czytanie As New IO.BinaryReader(System.IO.File.Open(nazwa_pliku_pelna, System.IO.FileMode.Open))
 
-                    TextBox1.Text = ""
+                        TextBox1.Text = ""
 
-                    ' The loop reads before checking the end, so an empty file throws on the first
-                    ' ReadByte and ends in the Catch below.
-                    Do
-                        byteread = czytanie.ReadByte()
+                        ' The loop reads before checking the end, so an empty file throws on the first
+                        ' ReadByte and ends in the Catch below, with the file closed by Using.
+                        Do
+                            byteread = czytanie.ReadByte()
 
-                        ' Bytes 3 and 4 are the line-break markers. Every other byte is decoded by
-                        ' subtracting 2 and 3 in turn, e.g. 'C','E' decodes to "AB". The toggle is
-                        ' not reset at line breaks, so it must keep matching the alternation used
-                        ' in Zapisz_plik_na_dysku.
-                        Select Case byteread
+                            ' Bytes 3 and 4 are the line-break markers. Every other byte is decoded by
+                            ' subtracting 2 and 3 in turn, e.g. 'C','E' decodes to "AB". The toggle is
+                            ' not reset at line breaks, so it must keep matching the alternation used
+                            ' in Zapisz_plik_na_dysku.
+                            Select Case byteread
 
-                            Case 3
-                                ' Text is committed only on a byte 3, so anything after the last 3
-                                ' is never added.
-                                tekst_plikulinia = tekst_plikulinia + vbCrLf
-                                plikcalosctekst = plikcalosctekst + tekst_plikulinia
-                                tekst_plikulinia = ""
-                            Case 4
-                            Case Else
-                                If dziwnylicznik = True Then
-                                    tekst_plikulinia = tekst_plikulinia & Chr(CDbl(byteread) - 3)
-                                    dziwnylicznik = False
-                                Else
-                                    tekst_plikulinia = tekst_plikulinia & Chr(CDbl(byteread) - 2)
-                                    dziwnylicznik = True
-                                End If
-                        End Select
+                                Case 3
+                                    ' Text is committed only on a byte 3, so anything after the last 3
+                                    ' is never added.
+                                    tekst_plikulinia = tekst_plikulinia + vbCrLf
+                                    plikcalosctekst = plikcalosctekst + tekst_plikulinia
+                                    tekst_plikulinia = ""
+                                Case 4
+                                Case Else
+                                    If dziwnylicznik = True Then
+                                        tekst_plikulinia = tekst_plikulinia & Chr(CDbl(byteread) - 3)
+                                        dziwnylicznik = False
+                                    Else
+                                        tekst_plikulinia = tekst_plikulinia & Chr(CDbl(byteread) - 2)
+                                        dziwnylicznik = True
+                                    End If
+                            End Select
 
-                    Loop Until czytanie.BaseStream.Length = czytanie.BaseStream.Position
-                    czytanie.Dispose()
+                        Loop Until czytanie.BaseStream.Length = czytanie.BaseStream.Position
+                    End Using
                     Tekst_Do_TextBoxa(plikcalosctekst)
 
                 Case 2, 3, 4
@@ -567,9 +567,8 @@ Partial Public Class Form1
         Dim czas As Integer
         Dim tabczas(1000) As Integer
 
-        ' licznik is still 0 here, so the extra-measurement flag is read from weld 1, whatever
-        ' daneIndex is.
-        modulator_z_poprzednio = zgrzewy(licznik + 1).dodatkowy_pomiar
+        ' The extra-measurement flag of the weld shown sets the time stride and the T1 series.
+        modulator_z_poprzednio = zgrzewy(daneIndex).dodatkowy_pomiar
 
         Chart1.Series("U[V]").Points.Clear()
         Chart1.Series("I[A]").Points.Clear()

@@ -213,6 +213,10 @@ Partial Public Class Form1
             ' The page must define the script functions Initialize and AddMarker. Initialize takes
             ' zoom, latitude, longitude and map type, in that order.
             WebBrowser2.DocumentText = My.Computer.FileSystem.ReadAllText(Application.StartupPath & "\GoogleMap1.htm")
+            ' The page loads after DocumentText is set; its script functions exist once it is complete.
+            Do Until WebBrowser2.ReadyState = WebBrowserReadyState.Complete
+                Application.DoEvents()
+            Loop
             InitialZoom = 12
             InitialLatitude = 50.733196
             InitialLongitude = 16.644795

@@ -280,6 +280,10 @@ Partial Public Class Form1
             End If
 
         Next i
+        titleFont.Dispose()
+        regFont.Dispose()
+        boldFont.Dispose()
+        format.Dispose()
     End Sub
     ''' <summary>
     ''' Builds the whole page map before any page prints. Columns are split first, then the rows of

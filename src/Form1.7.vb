@@ -94,7 +94,7 @@ Partial Public Class Form1
 
             For gridCol = pages(j).startCol To pages(j).startCol + pages(j).columns - 1
                 rect = New Rectangle(coord_x, coord_y, DataGridView1.Columns(gridCol).Width, DataGridView1.ColumnHeadersHeight)
-                e.Graphics.FillRectangle(New SolidBrush(SystemColors.ControlLight), rect)
+                e.Graphics.FillRectangle(SystemBrushes.ControlLight, rect)
                 e.Graphics.DrawRectangle(Pens.Black, rect)
                 e.Graphics.DrawString(DataGridView1.Columns(gridCol).HeaderCell.Value.ToString, DataGridView1.Font, Brushes.Black, rect, format)
                 coord_x += DataGridView1.Columns(gridCol).Width
@@ -163,6 +163,7 @@ Partial Public Class Form1
         Dim printPrev As New PrintPreviewDialog()
         printPrev.Document = PrintDocument2
         printPrev.ShowDialog()
+        printPrev.Dispose()
     End Sub
 
 
@@ -194,10 +195,9 @@ Partial Public Class Form1
         Dim wiesze_na_stronie As Integer
         pageWidth = CInt(PrintDocument3.DefaultPageSettings.PrintableArea.Width) - 40 - 2 * Label13.Height
         pageHeigh = CInt(PrintDocument3.DefaultPageSettings.PrintableArea.Height) - 40
-        ' The split is capped at 1000 pieces, and the last piece keeps all remaining text.
         ' PrintPage splits TextBox1 the same way, so the startRow indexes computed here must point
         ' into that array.
-        Dim linie_tekstu As String() = Split(TextBox1.Text, vbCrLf, 1000)
+        Dim linie_tekstu As String() = Split(TextBox1.Text, vbCrLf)
         ' The last piece is the empty one after the final line break (or Display1's "koniec"),
         ' so ile_linii is the index of the last line, and gridRow 0..ile_linii pages every line.
         Dim ile_linii As Integer = (linie_tekstu.GetUpperBound(0) - 1)
@@ -328,7 +328,7 @@ Partial Public Class Form1
         format.Alignment = StringAlignment.Center
         format.LineAlignment = StringAlignment.Center
 
-        linie_tekstu = Split(TextBox1.Text, vbCrLf, 1000)
+        linie_tekstu = Split(TextBox1.Text, vbCrLf)
         ' ile_linii is computed the same way as in BeginPrint. The pages use indexes up to it.
         Dim ile_linii As Integer = (linie_tekstu.GetUpperBound(0) - 1)
 
@@ -338,15 +338,16 @@ Partial Public Class Form1
         Dim rect As Rectangle
 
         ' Static for the same reason as in PrintDocument2: one page per call. It is reset to 0
-        ' after the last page so a second preview starts from the beginning.
+        ' after the last page so a second preview starts from the beginning. The text has no
+        ' columns, so only the first page across of each band is printed.
         Static filedPageIndex2 As Integer = 0
 
 
-        For j = filedPageIndex2 To pages.Count - 1
+        For j = filedPageIndex2 To pages.Count - 1 Step maxPagesWide
             rect = New Rectangle(nrLinii, i_nrLinii, DataGridView1.RowHeadersWidth, DataGridView1.ColumnHeadersHeight)
             ' Str puts a leading space before a positive number, which separates it from the label
             ' text.
-            e.Graphics.DrawString(aktulne_napisy.wydruk_strona + Str(j + 1), Label1.Font, System.Drawing.Brushes.Black, Rectangle3, format)
+            e.Graphics.DrawString(aktulne_napisy.wydruk_strona + Str(j \ maxPagesWide + 1), Label1.Font, System.Drawing.Brushes.Black, Rectangle3, format)
 
             nrLinii += rect.Width
             i_nrLinii = Rectangle1.Bottom + 10
@@ -361,14 +362,16 @@ Partial Public Class Form1
                 i_nrLinii += wysokosc_zakladek
             Next
 
-            If j <> pages.Count - 1 Then
-                filedPageIndex2 = j + 1
+            If j <> pages.Count - maxPagesWide Then
+                filedPageIndex2 = j + maxPagesWide
                 e.HasMorePages = True
+                text_font.Dispose()
                 Return
             Else
                 filedPageIndex2 = 0
             End If
         Next
+        text_font.Dispose()
     End Sub
 
     Private Sub PrintDocument3_EndPrint(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintEventArgs) Handles PrintDocument3.EndPrint
@@ -379,6 +382,7 @@ Partial Public Class Form1
         Dim printPrev As New PrintPreviewDialog()
         printPrev.Document = PrintDocument3
         printPrev.ShowDialog()
+        printPrev.Dispose()
     End Sub
 
     Private Sub DrukujTekstToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DrukujTekstMenuItem.Click
@@ -386,6 +390,7 @@ Partial Public Class Form1
 
         printPrev.Document = PrintDocument3
         printPrev.ShowDialog()
+        printPrev.Dispose()
 
     End Sub
 
@@ -395,6 +400,8 @@ Partial Public Class Form1
         'wybór zgrzewu podczas przemieszczania kursora w talicy
         '---------------------------------------------------------------------------------------------------
 
+        ' Clearing the rows leaves no current cell, and so no weld to show.
+        If DataGridView1.CurrentCellAddress.Y < 0 Then Exit Sub
         biezacy_zgrzew = DataGridView1.Rows(DataGridView1.CurrentCellAddress.Y).HeaderCell.Value
 
         ' The header cell value becomes the current weld number. Values below 1 are raised to 1
@@ -516,8 +523,10 @@ Partial Public Class Form1
 
         DataGridView1.Rows.Clear()
         Fillgrid_eop(budowa_combo1.Text, Convert.ToInt32(filtr_zgrzewy_od.Value), Convert.ToInt32(filtr_zgrzewy_do.Value))
-        DataGridView1.ClearSelection()
-        DataGridView1.Rows(0).Selected = True ' Ustawia na pierwszej lini gdy zmieniany jest filtr.
+        If gridIndex > 0 Then
+            DataGridView1.ClearSelection()
+            DataGridView1.Rows(0).Selected = True ' Ustawia na pierwszej lini gdy zmieniany jest filtr.
+        End If
 
 
     End Sub
@@ -583,7 +592,6 @@ Partial Public Class Form1
 
     Private Sub ToolStripButton6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton6.Click
         ' pokazanie mapy google
-        internet_ping = My.Computer.Network.Ping("google.com")
         ' The map is shown only when the network is available and the ping succeeds. A failed ping
         ' shows no message.
         If My.Computer.Network.IsAvailable Then
@@ -642,10 +650,11 @@ Partial Public Class Form1
         Catch ex
 
             MsgBox(ex.Message)
+            Exit Sub
         End Try
 
-        ' RTS and DTR are raised only when Open succeeded. The state reset and Timer1 below run
-        ' even when Open failed.
+        ' RTS and DTR are raised only when Open succeeded. A failed Open has ended here, so the
+        ' text shown stays and Timer1 does not start.
         If COMPort.IsOpen = True Then
             COMPort.RtsEnable = True
             COMPort.DtrEnable = True
@@ -671,6 +680,7 @@ Partial Public Class Form1
 
         printPrev.Document = PrintDocument2
         printPrev.ShowDialog()
+        printPrev.Dispose()
 
     End Sub
 
@@ -679,8 +689,10 @@ Partial Public Class Form1
             DataGridView1.Rows.Clear()
 
             Fillgrid_eop(aktulne_napisy.filtr_wszystko, Convert.ToInt32(filtr_zgrzewy_od.Value), Convert.ToInt32(filtr_zgrzewy_do.Value))
-            DataGridView1.ClearSelection()
-            DataGridView1.Rows(0).Selected = True ' Ustawia na pierwszej lini gdy zmieniany jest filtr.
+            If gridIndex > 0 Then
+                DataGridView1.ClearSelection()
+                DataGridView1.Rows(0).Selected = True ' Ustawia na pierwszej lini gdy zmieniany jest filtr.
+            End If
 
         End If
 
@@ -701,8 +713,10 @@ Partial Public Class Form1
             DataGridView1.Rows.Clear()
 
             Fillgrid_eop(aktulne_napisy.filtr_wszystko, Convert.ToInt32(filtr_zgrzewy_od.Value), Convert.ToInt32(filtr_zgrzewy_do.Value))
-            DataGridView1.ClearSelection()
-            DataGridView1.Rows(0).Selected = True ' Ustawia na pierwszej lini gdy zmieniany jest filtr.
+            If gridIndex > 0 Then
+                DataGridView1.ClearSelection()
+                DataGridView1.Rows(0).Selected = True ' Ustawia na pierwszej lini gdy zmieniany jest filtr.
+            End If
 
 
         End If
@@ -719,8 +733,10 @@ Partial Public Class Form1
             DataGridView1.Rows.Clear()
 
             Fillgrid_eop(aktulne_napisy.filtr_wszystko, Convert.ToInt32(filtr_zgrzewy_od.Value), Convert.ToInt32(filtr_zgrzewy_do.Value))
-            DataGridView1.ClearSelection()
-            DataGridView1.Rows(0).Selected = True ' Ustawia na pierwszej lini gdy zmieniany jest filtr.
+            If gridIndex > 0 Then
+                DataGridView1.ClearSelection()
+                DataGridView1.Rows(0).Selected = True ' Ustawia na pierwszej lini gdy zmieniany jest filtr.
+            End If
 
 
         End If
@@ -741,8 +757,10 @@ Partial Public Class Form1
             DataGridView1.Rows.Clear()
 
             Fillgrid_eop(aktulne_napisy.filtr_wszystko, Convert.ToInt32(filtr_zgrzewy_od.Value), Convert.ToInt32(filtr_zgrzewy_do.Value))
-            DataGridView1.ClearSelection()
-            DataGridView1.Rows(0).Selected = True ' Ustawia na pierwszej lini gdy zmieniany jest filtr.
+            If gridIndex > 0 Then
+                DataGridView1.ClearSelection()
+                DataGridView1.Rows(0).Selected = True ' Ustawia na pierwszej lini gdy zmieniany jest filtr.
+            End If
 
         End If
     End Sub
@@ -760,8 +778,10 @@ Partial Public Class Form1
             DataGridView1.Rows.Clear()
 
             Fillgrid_eop(aktulne_napisy.filtr_wszystko, Convert.ToInt32(filtr_zgrzewy_od.Value), Convert.ToInt32(filtr_zgrzewy_do.Value))
-            DataGridView1.ClearSelection()
-            DataGridView1.Rows(0).Selected = True ' Ustawia na pierwszej lini gdy zmieniany jest filtr.
+            If gridIndex > 0 Then
+                DataGridView1.ClearSelection()
+                DataGridView1.Rows(0).Selected = True ' Ustawia na pierwszej lini gdy zmieniany jest filtr.
+            End If
 
         End If
 

@@ -100,10 +100,43 @@ Public Class Druk
         Using f = Wczytany("eopx.txt", 3)
             Dim strony = Podglad(Sub() f.DrukujTekstMenuItem.PerformClick())
             Dim gora = 40 + f.Label13.Height + f.DataGridView1.ColumnHeadersHeight + 10
-            Dim pokazane = strony.SelectMany(Function(s) Linie(s, gora)).Distinct().Count()
+            Dim pokazane = strony.SelectMany(Function(s) Linie(s, gora)).Count()
             Assert.Equal(File.ReadAllLines(Path.Combine(Dane, "eopx.txt")).Length, pokazane)
         End Using
+        ' A text of more than 1000 lines, printed on pages of its own to keep the memory small.
+        Dim dlugi = Path.Combine(Path.GetTempPath(), "talmetec_dlugi.txt")
+        Dim eopx = File.ReadAllLines(Path.Combine(Dane, "eopx.txt"))
+        File.WriteAllLines(dlugi, {eopx(0)}.Concat(Enumerable.Repeat(eopx(1), 1100)))
+        Using f = Wczytany(dlugi, 3)
+            Dim strony As New Strony With {.Gora = 40 + f.Label13.Height + f.DataGridView1.ColumnHeadersHeight + 10}
+            f.PrintDocument3.PrintController = strony
+            f.PrintDocument3.Print()
+            Assert.Equal(1101, strony.Linie)
+        End Using
+        File.Delete(dlugi)
     End Sub
+
+    ''' <summary>
+    ''' Prints each page on a white bitmap of its own and counts the lines of text that it shows.
+    ''' </summary>
+    Private Class Strony
+        Inherits PrintController
+        Public Gora, Linie As Integer
+        Private strona As Bitmap
+
+        Public Overrides Function OnStartPage(ByVal document As PrintDocument, ByVal e As PrintPageEventArgs) As Graphics
+            strona = New Bitmap(300, e.PageBounds.Height)
+            Dim g = Graphics.FromImage(strona)
+            g.Clear(Color.White)
+            Return g
+        End Function
+
+        Public Overrides Sub OnEndPage(ByVal document As PrintDocument, ByVal e As PrintPageEventArgs)
+            e.Graphics.Dispose()
+            Linie += Druk.Linie(strona, Gora).Count
+            strona.Dispose()
+        End Sub
+    End Class
 
     <Fact>
     Public Sub Ustawienia_drukarki_zostaja_po_OK()

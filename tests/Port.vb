@@ -19,9 +19,17 @@ Public Class Port
             Czekaj(Function() port.IsOpen AndAlso port.BytesToRead > 0)
             Dim zdarzenie = GetType(IO.Ports.SerialDataReceivedEventArgs).GetConstructors(Ukryte)(0).Invoke({IO.Ports.SerialData.Chars})
             Dim wywolaj = GetType(IO.Ports.SerialPort).GetMethod("OnDataReceived", Ukryte, Nothing, {zdarzenie.GetType()}, Nothing)
-            Dim watek As New Threading.Thread(Sub() wywolaj.Invoke(port, {zdarzenie}))
+            Dim blad As Exception = Nothing
+            Dim watek As New Threading.Thread(Sub()
+                                                  Try
+                                                      wywolaj.Invoke(port, {zdarzenie})
+                                                  Catch ex As Exception
+                                                      blad = ex.InnerException
+                                                  End Try
+                                              End Sub)
             watek.Start()
-            Czekaj(Function() Wiersze(f).Count = 3)
+            Czekaj(Function() blad IsNot Nothing OrElse Wiersze(f).Count = 3)
+            Assert.Null(blad)
             Assert.False(port.IsOpen)
             Return f
         Finally
@@ -40,6 +48,13 @@ Public Class Port
             Assert.Equal(3, f.Chart1.Series("T[C]").Points.Count)
             Assert.True(f.ToolStripButton7.Enabled)
         End Using
+        ' Bytes 2 after the last line: one of them is shifted by 3 below zero.
+        Dim z_bajtami = Path.Combine(Path.GetTempPath(), "talmetec_stx.txt")
+        File.WriteAllBytes(z_bajtami, File.ReadAllBytes(Path.Combine(Dane, "eopx.txt")).Concat({2, 2}).ToArray())
+        Using f = Odbierz(z_bajtami)
+            Assert.Equal(File.ReadAllText(Path.Combine(Dane, "eopx.txt")) & "koniec", f.TextBox1.Text)
+        End Using
+        File.Delete(z_bajtami)
     End Sub
 
     <Fact>

@@ -54,6 +54,17 @@ Public Class Wybor
             f.Button3.PerformClick()
             Assert.Equal(3D, f.filtr_zgrzewy_do.Value)
 
+            f.budowa_combo1.Text = "NIGDZIE"
+            GetType(ComboBox).GetMethod("OnTextUpdate", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.budowa_combo1, {EventArgs.Empty})
+            Assert.Equal("", Numery(f))
+            f.Button3.PerformClick()
+            f.RadioButton3.PerformClick()
+            f.filtr_zgrzewy_od.Value = 3
+            Kliknij(f.filtr_zgrzewy_od)
+            Assert.Equal("", Numery(f))
+            f.Button3.PerformClick()
+            Assert.Equal("1,2,3", Numery(f))
+
             f.DateTimePicker1.Value = New Date(2024, 3, 15)
             Assert.Equal("2,3", Numery(f))
             f.DateTimePicker2.Value = New Date(2024, 3, 15)

@@ -23,6 +23,7 @@ Public Class Zasady
             Assert.Equal("550", nowy.twr)
             Assert.Equal(40.0F, nowy.U(1))
             Assert.Equal(2, nowy.liczba_odczytow)
+            Assert.Equal("500", Odczytaj(f, "Zgrzewarka V1.1115" & vbTab & "EOPx", Rekord & "40.0" & vbTab & "32.0" & vbTab).twr)
             Dim znacznik = Odczytaj(f, "Zgrzewarka V1.1116" & vbTab & "EOPx", Rekord & "7" & vbTab & Chr(30) & vbTab & "41.0" & vbTab & "32.0" & vbTab)
             Assert.Equal(41.0F, znacznik.U(1))
             f.TextBox1.Text = "Zgrzewarka V1.1100" & vbTab & "EOPe" & vbCrLf
@@ -46,6 +47,9 @@ Public Class Zasady
             Assert.Equal(1600.0F, f.maxR)
             Dim inna = Odczytaj(f, "Zgrzewarka V1.1116" & vbTab & "EOPx", Rekord.Replace("1200" & vbTab & "1200", "1100" & vbTab & "1200") & "40" & vbTab & "32" & vbTab)
             Assert.Equal(50 / (1200 * 0.0055) + 20, inna.T(1), 3)
+            Dim przed_pusta = Odczytaj(f, "Zgrzewarka V1.1116" & vbTab & "EOPx", Rekord & "40" & vbTab & "32" & vbTab & vbCrLf & vbCrLf & Rekord & "40" & vbTab & "25" & vbTab)
+            Assert.Equal(2, przed_pusta.liczba_odczytow)
+            Assert.Equal(1250.0F, przed_pusta.R(1))
         End Using
     End Sub
 
