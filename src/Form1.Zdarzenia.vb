@@ -385,7 +385,7 @@ Partial Public Class Form1
         printPrev.Dispose()
     End Sub
 
-    Private Sub DrukujTekstToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DrukujTekstMenuItem.Click
+    Private Sub DrukujTekstMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DrukujTekstMenuItem.Click
         Dim printPrev As New PrintPreviewDialog()
 
         printPrev.Document = PrintDocument3
@@ -575,7 +575,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub ToolStripMenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ZapiszNaDysk_menu.Click
+    Private Sub ZapiszNaDysk_menu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ZapiszNaDysk_menu.Click
 
         Zapisz_plik_na_dysku()
 
@@ -819,7 +819,7 @@ Partial Public Class Form1
         WykresFast(biezacy_zgrzew)
     End Sub
 
-    Private Sub ToolStripMenuItem4_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem4.Click
+    Private Sub ToolStripMenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem4.Click
         jezyk = _PL
         Ustaw_jezyk(jezyk)
     End Sub
