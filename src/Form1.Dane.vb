@@ -380,8 +380,8 @@ Partial Public Class Form1
 
         Read_info_line()
 
-        ' Machine type 2 skips weld parsing, and the weld tools are disabled further down.
-        If rodzaj_maszyny <> 2 Then
+        ' An unknown machine type skips weld parsing, and the weld tools are disabled further down.
+        If rodzaj_maszyny <> _NIEZNANA Then
             Dane_eop()
         Else
             DataGridView1.Rows.Clear()
@@ -423,7 +423,7 @@ Partial Public Class Form1
 
         WykresFast(biezacy_zgrzew)
 
-        If rodzaj_maszyny <> 2 Then
+        If rodzaj_maszyny <> _NIEZNANA Then
 
             ToolStripButton2.Enabled = True
             ToolStripButton5.Enabled = True

@@ -143,7 +143,7 @@ Partial Public Class Form1
 
         Select Case odczyt.modul_programu
             Case "EOPe"
-                rodzaj_maszyny = 0
+                rodzaj_maszyny = _EOPE
                 If liczba_pol > 5 Then   ' niepełny nagłówek
                     odczyt.inwestor = naglowek(2)
                     odczyt.wykonawca = naglowek(3)
@@ -177,7 +177,7 @@ Partial Public Class Form1
                 Wykres_R = False
                 Wykres_T = False
             Case "EOPx", "EOPp"
-                rodzaj_maszyny = 1
+                rodzaj_maszyny = _EOPX
                 If liczba_pol > 7 Then   ' niepełny nagłówek
                     odczyt.inwestor = naglowek(2)
                     odczyt.wykonawca = naglowek(3)
@@ -199,15 +199,15 @@ Partial Public Class Form1
                 Wykres_R = False
                 Wykres_T = True
             Case Else
-                rodzaj_maszyny = 2
+                rodzaj_maszyny = _NIEZNANA
         End Select
         ToolStripStatusLabel1.Text = odczyt.wersja_programu + " | " + odczyt.typ + " | " + odczyt.nr_wyrobu + " | " + odczyt.modul_programu + " | " + odczyt.inwestor + " | " + odczyt.wykonawca + " | " + odczyt.data_odczytu
     End Sub
 
     ''' <summary>
-    ''' prn1 = 1 picks the print layouts. Any rodzaj_maszyny other than 1, including 2, uses the
-    ''' EOPe names and widths. The grid must already have 17 columns, and every name and width array
-    ''' needs at least 17 entries.
+    ''' prn1 = 1 picks the print layouts. Any rodzaj_maszyny other than _EOPX, including
+    ''' _NIEZNANA, uses the EOPe names and widths. The grid must already have 17 columns, and every
+    ''' name and width array needs at least 17 entries.
     ''' </summary>
     Public Sub Paramgrid_eop(ByVal prn1 As Byte)
         Dim i As Byte
@@ -217,7 +217,7 @@ Partial Public Class Form1
         End With
         If prn1 = 1 Then
             For i = 0 To 16
-                If rodzaj_maszyny = 1 Then
+                If rodzaj_maszyny = _EOPX Then
                     With DataGridView1
                         .Columns(i).Name = names_eopx_prn(i)
                         .Columns(i).Width = width_eopx_prn(i)
@@ -231,7 +231,7 @@ Partial Public Class Form1
             Next
         Else
             For i = 0 To 16
-                If rodzaj_maszyny = 1 Then
+                If rodzaj_maszyny = _EOPX Then
                     With DataGridView1
                         .Columns(i).Name = names_eopx(i)
                         .Columns(i).Width = width_eopx(i)
@@ -290,7 +290,7 @@ Partial Public Class Form1
             End If
 
             Select Case rodzaj_maszyny
-                Case 0
+                Case _EOPE
                     If show2 And show1 Then
                         If show4 And (show5) And (show6) Then
                             DataGridView1.Rows.Add()
@@ -317,7 +317,7 @@ Partial Public Class Form1
                             gridIndex = gridIndex + 1
                         End If 'filtr
                     End If
-                Case 1
+                Case _EOPX
                     If show2 And show1 Then
                         If show4 And (show5) And (show6) Then
                             DataGridView1.Rows.Add()
@@ -345,7 +345,7 @@ Partial Public Class Form1
                     End If
                 ' Unknown machine types add no rows.
                 Case Else
-                    rodzaj_maszyny = 2
+                    rodzaj_maszyny = _NIEZNANA
 
             End Select
         Next
@@ -377,7 +377,7 @@ Partial Public Class Form1
             End If
         Next i
         Select Case rodzaj_maszyny
-            Case 0  'EOPe
+            Case _EOPE
                 zgrzewy(numer_linii).liczba_odczytow = n
                 If n > 0 Then
                     Try
@@ -433,9 +433,9 @@ Partial Public Class Form1
                 ' 1.1115, else 20. Old programs always use 14 and ignore any marker.
                 If pocz_pomiary = 0 Then
                     If Nowy_program1116 = True Then
-                        pocz_pomiary = 24 + 0
+                        pocz_pomiary = 24
                     Else
-                        pocz_pomiary = 20 + 0
+                        pocz_pomiary = 20
                     End If
                 End If
 
@@ -448,7 +448,7 @@ Partial Public Class Form1
                 End Try
                 zgrzewy(numer_linii).R0 = rezystancja_zmierzona
                 T0 = 20
-            Case 1 ' EOPx, EOPP
+            Case _EOPX ' EOPx, EOPP
                 If n > 0 Then
                     Try
                         zgrzewy(numer_linii).nr_zgrzewu = Val(Pola(0))
@@ -508,9 +508,9 @@ Partial Public Class Form1
                 ' Same fallback for EOPx/EOPp: 29 or 25, and always 19 for old programs.
                 If pocz_pomiary = 0 Then
                     If Nowy_program1116 = True Then
-                        pocz_pomiary = 29 + 0
+                        pocz_pomiary = 29
                     Else
-                        pocz_pomiary = 25 + 0
+                        pocz_pomiary = 25
                     End If
                 End If
                 Try
@@ -533,7 +533,7 @@ Partial Public Class Form1
                 End If
             ' Unknown machine types leave the record's fields unfilled.
             Case Else
-                rodzaj_maszyny = 2
+                rodzaj_maszyny = _NIEZNANA
 
         End Select
     End Sub

@@ -49,7 +49,7 @@ Partial Public Class Form1
         'czesc poczatkowa wydruku informująca o rodzaju zgrzewarki, podatakch dotyczących programu
         prnRect.Height = titleSize.Height
         prnRect.Y -= CInt(regSize.Height) 'cofamy sie o wysokosc regSize aby wydruk zaczynał się od samego poczatku
-        If rodzaj_maszyny = 1 Then
+        If rodzaj_maszyny = _EOPX Then
             format.Alignment = StringAlignment.Near
             e.Graphics.DrawString(aktulne_napisy.wydruk_chartTitle, titleFont, Brushes.Blue, prnRect, format)
             prnRect.Y += CInt(titleSize.Height)
@@ -249,7 +249,7 @@ Partial Public Class Form1
             prnRect.X = e.MarginBounds.X
             prnRect.Y += CInt(smallRegSize.Height)
             ' For other machine types the loop still advances Y but draws nothing.
-            If rodzaj_maszyny = 1 Then
+            If rodzaj_maszyny = _EOPX Then
                 Dim Ti As Integer
                 Dim T_val_i As String
                 For k = 0 To ile_str_h - 1
