@@ -15,7 +15,7 @@ Partial Public Class Form1
     ''' filter ranges.
     ''' </summary>
     Sub Dane_eop()
-        Dim modulator_z_poprzedniego_zgrzewu As Integer = 2
+        Dim krok_odczytu As Integer = 2
         Dim dodatkowy_pomiar As Integer = Nothing
         Dim tmp_num As Integer = -1
         Dim tmp_num2 As Integer = -1
@@ -144,9 +144,9 @@ Partial Public Class Form1
             End If
 
             If dodatkowy_pomiar = 1 Then
-                modulator_z_poprzedniego_zgrzewu = 3
+                krok_odczytu = 3
             Else
-                modulator_z_poprzedniego_zgrzewu = 2
+                krok_odczytu = 2
             End If
 
             iWiersze = 1
@@ -154,7 +154,7 @@ Partial Public Class Form1
             ' Stops so that tmp_num + stride - 1 stays below liczba_pol. For example, liczba_pol =
             ' 10, stride 2 and pocz_pomiary = 4 read pairs at 4, 6 and 8, the last field read
             ' being Pola(9).
-            For tmp_num = pocz_pomiary To liczba_pol - modulator_z_poprzedniego_zgrzewu Step modulator_z_poprzedniego_zgrzewu
+            For tmp_num = pocz_pomiary To liczba_pol - krok_odczytu Step krok_odczytu
 
                 Try
                     tmp_napiecie = Single.Parse(Pola(tmp_num), enUS.NumberFormat)
@@ -270,7 +270,7 @@ Partial Public Class Form1
         Dim tmpznak As String
         Dim odczytanyznak As Byte
         Dim licznik As Integer
-        Dim dziwnylicznik As Boolean
+        Dim kodowanie As Boolean
         Dim Nazwapliku As String
         Dim licznikpetli As Integer
         Dim otwieraczplik As New OpenFileDialog
@@ -286,7 +286,7 @@ Partial Public Class Form1
         licznik = 0
         Nazwapliku = otwieraczplik.FileName
         nazwa_pliku_pelna = ""
-        dziwnylicznik = False
+        kodowanie = False
 
         With otwieraczplik
             .Filter = aktulne_napisy.fileopen
@@ -331,12 +331,12 @@ Partial Public Class Form1
                                     tekst_plikulinia = ""
                                 Case 4
                                 Case Else
-                                    If dziwnylicznik = True Then
+                                    If kodowanie = True Then
                                         tekst_plikulinia = tekst_plikulinia & Chr(CDbl(byteread) - 3)
-                                        dziwnylicznik = False
+                                        kodowanie = False
                                     Else
                                         tekst_plikulinia = tekst_plikulinia & Chr(CDbl(byteread) - 2)
-                                        dziwnylicznik = True
+                                        kodowanie = True
                                     End If
                             End Select
 
@@ -491,7 +491,7 @@ Partial Public Class Form1
         Dim lines() As String
         Dim WynikOkno As DialogResult
         Dim NazwaPliku As String
-        Dim liczbawierszy1 As Integer
+        Dim plik As Integer
         Dim i As Integer
 
         tekst_kodujacy = New StringBuilder
@@ -541,12 +541,12 @@ Partial Public Class Form1
 
                 Next licznik
 
-                liczbawierszy1 = FreeFile()
+                plik = FreeFile()
 
 
-                FileOpen(liczbawierszy1, Zapisz.FileName, OpenMode.Output, OpenAccess.Default, OpenShare.Default)
+                FileOpen(plik, Zapisz.FileName, OpenMode.Output, OpenAccess.Default, OpenShare.Default)
                 ' Print writes no line terminator, so the encoded text is written as it stands.
-                Print(liczbawierszy1, tekst_kodujacy.ToString)
+                Print(plik, tekst_kodujacy.ToString)
                 ' FileClose with no arguments closes every file opened through FileOpen.
                 FileClose()
             Case Else
@@ -561,14 +561,14 @@ Partial Public Class Form1
 
     End Sub
     Sub WykresFast(ByVal daneIndex As Integer)
-        Dim modulator_z_poprzednio As Integer = 0
+        Dim dodatkowy_pomiar As Integer = 0
         Dim napiecie, prad, temperatura, opor, temperatura1 As Double
         Dim licznik As Integer
         Dim czas As Integer
         Dim tabczas(1000) As Integer
 
         ' The extra-measurement flag of the weld shown sets the time stride and the T1 series.
-        modulator_z_poprzednio = zgrzewy(daneIndex).dodatkowy_pomiar
+        dodatkowy_pomiar = zgrzewy(daneIndex).dodatkowy_pomiar
 
         Chart1.Series("U[V]").Points.Clear()
         Chart1.Series("I[A]").Points.Clear()
@@ -583,7 +583,7 @@ Partial Public Class Form1
 
         For licznik = 0 To zgrzewy(daneIndex).liczba_odczytow - 2
 
-            If modulator_z_poprzednio = 1 Then
+            If dodatkowy_pomiar = 1 Then
                 ' The time axis is the reading number times mnoznik times the stride. For example,
                 ' mnoznik 1 with stride 2 gives 2, 4, 6.
                 czas = (licznik + 1) * zgrzewy(daneIndex).mnoznik * 3
@@ -636,7 +636,7 @@ Partial Public Class Form1
 
         ' T1 exists only with the extra measurement, so the series and its checkbox are hidden
         ' otherwise.
-        If modulator_z_poprzednio = 1 Then
+        If dodatkowy_pomiar = 1 Then
 
             If Wykres_T1 = True Then
                 Chart1.Series("T1[C]").Enabled = True

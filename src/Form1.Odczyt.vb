@@ -9,40 +9,40 @@ Partial Public Class Form1
     ''' exceptions are not caught here.
     ''' </summary>
     Private Sub Receiver(ByVal sender As Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles COMPort.DataReceived
-        Dim x As Byte, xx As String, xxx As String, indekser As Boolean = False
-        xx = ""
-        xxx = ""
+        Dim x As Byte, linia_zwykla As String, linia_przesunieta As String, kodowanie As Boolean = False
+        linia_zwykla = ""
+        linia_przesunieta = ""
         Try
             COMPort.ReadTimeout = 1000
             Do
                 x = COMPort.ReadByte
                 Numberofbytes += 1
-                ' Two texts are built from one stream. xx keeps bytes as received and is flushed
-                ' at byte 13. xxx holds the shifted bytes and is flushed at byte 3. Bytes 4 and 10
-                ' are dropped from both.
+                ' Two texts are built from one stream. linia_zwykla keeps bytes as received and is
+                ' flushed at byte 13. linia_przesunieta holds the shifted bytes and is flushed at
+                ' byte 3. Bytes 4 and 10 are dropped from both.
                 Select Case x
                     Case 3
-                        xxx = xxx + Chr(13) + Chr(10)
-                        Tekst_Do_TextBoxa(xxx)
-                        xxx = ""
+                        linia_przesunieta = linia_przesunieta + Chr(13) + Chr(10)
+                        Tekst_Do_TextBoxa(linia_przesunieta)
+                        linia_przesunieta = ""
                     Case 13
-                        xx = xx + Chr(13) + Chr(10)
-                        Tekst_Do_TextBoxa(xx)
-                        xx = ""
+                        linia_zwykla = linia_zwykla + Chr(13) + Chr(10)
+                        Tekst_Do_TextBoxa(linia_zwykla)
+                        linia_zwykla = ""
                     Case 4, 10
                     Case Else
-                        ' The shift alternates 2, 3, 2, 3, starting with 2. indekser is local, so
+                        ' The shift alternates 2, 3, 2, 3, starting with 2. kodowanie is local, so
                         ' the alternation restarts with every DataReceived call. Example: bytes
                         ' 70, 71 become chars 68, 68. A byte below the shift wraps round as a byte
                         ' does, e.g. byte 1 shifted by 3 gives char 254.
-                        If indekser = True Then
-                            xxx = xxx + Chr((x - 3) And 255)
-                            indekser = False
+                        If kodowanie = True Then
+                            linia_przesunieta = linia_przesunieta + Chr((x - 3) And 255)
+                            kodowanie = False
                         Else
-                            xxx = xxx + Chr((x - 2) And 255)
-                            indekser = True
+                            linia_przesunieta = linia_przesunieta + Chr((x - 2) And 255)
+                            kodowanie = True
                         End If
-                        xx = xx & Chr(x)
+                        linia_zwykla = linia_zwykla & Chr(x)
                 End Select
             Loop
         Catch ex As TimeoutException
@@ -252,47 +252,47 @@ Partial Public Class Form1
     ''' </summary>
     Public Sub Fillgrid_eop(ByVal filtrOperator As String, ByVal filtr_od As Integer, ByVal filtr_do As Integer)
         Dim ii As Integer
-        Dim show1 As Boolean = True
-        Dim show2 As Boolean = True
-        Dim show4 As Boolean = True
-        Dim show5 As Boolean = True
-        Dim show6 As Boolean = True
+        Dim pokaz_data As Boolean = True
+        Dim pokaz_zakres As Boolean = True
+        Dim pokaz_operator As Boolean = True
+        Dim pokaz_budowa As Boolean = True
+        Dim pokaz_wynik As Boolean = True
 
         ' Paramgrid_eop indexes columns 0-16, so the count must be set first.
         DataGridView1.ColumnCount = 17
         Paramgrid_eop(0)
         gridIndex = 0
         For ii = 1 To liczba_linii
-            show1 = (zgrzewy(ii).data_zgrzewu >= DateTimePicker1.Value And zgrzewy(ii).data_zgrzewu <= DateTimePicker2.Value)
+            pokaz_data = (zgrzewy(ii).data_zgrzewu >= DateTimePicker1.Value And zgrzewy(ii).data_zgrzewu <= DateTimePicker2.Value)
             ' This range is by position in zgrzewy, not by nr_zgrzewu.
-            show2 = (ii >= filtr_zgrzewy_od.Value And ii <= filtr_zgrzewy_do.Value)
-            show4 = (zgrzewy(ii).operator_m = operator_combo1.Text)
+            pokaz_zakres = (ii >= filtr_zgrzewy_od.Value And ii <= filtr_zgrzewy_do.Value)
+            pokaz_operator = (zgrzewy(ii).operator_m = operator_combo1.Text)
             ' The filtr_wszystko entry turns the operator filter off; the site filter below works
             ' the same way.
-            If operator_combo1.Text = aktulne_napisy.filtr_wszystko Then show4 = True
-            show5 = (zgrzewy(ii).budowa = budowa_combo1.Text)
-            If budowa_combo1.Text = aktulne_napisy.filtr_wszystko Then show5 = True
+            If operator_combo1.Text = aktulne_napisy.filtr_wszystko Then pokaz_operator = True
+            pokaz_budowa = (zgrzewy(ii).budowa = budowa_combo1.Text)
+            If budowa_combo1.Text = aktulne_napisy.filtr_wszystko Then pokaz_budowa = True
             ' With RadioButton2 only "O.K." welds pass; with RadioButton3 only the others pass.
-            If RadioButton1.Checked = True Then show6 = True
+            If RadioButton1.Checked = True Then pokaz_wynik = True
             If RadioButton2.Checked = True Then
                 If zgrzewy(ii).blad = "O.K." Then
-                    show6 = True
+                    pokaz_wynik = True
                 Else
-                    show6 = False
+                    pokaz_wynik = False
                 End If
             End If
             If RadioButton3.Checked = True Then
                 If zgrzewy(ii).blad = "O.K." Then
-                    show6 = False
+                    pokaz_wynik = False
                 Else
-                    show6 = True
+                    pokaz_wynik = True
                 End If
             End If
 
             Select Case rodzaj_maszyny
                 Case _EOPE
-                    If show2 And show1 Then
-                        If show4 And (show5) And (show6) Then
+                    If pokaz_zakres And pokaz_data Then
+                        If pokaz_operator And (pokaz_budowa) And (pokaz_wynik) Then
                             DataGridView1.Rows.Add()
                             DataGridView1.Rows(gridIndex).HeaderCell.Value = ii.ToString
                             DataGridView1.Rows(gridIndex).Cells(0).Value = zgrzewy(ii).nr_zgrzewu
@@ -318,8 +318,8 @@ Partial Public Class Form1
                         End If 'filtr
                     End If
                 Case _EOPX
-                    If show2 And show1 Then
-                        If show4 And (show5) And (show6) Then
+                    If pokaz_zakres And pokaz_data Then
+                        If pokaz_operator And (pokaz_budowa) And (pokaz_wynik) Then
                             DataGridView1.Rows.Add()
                             DataGridView1.Rows(gridIndex).HeaderCell.Value = ii.ToString
                             DataGridView1.Rows(gridIndex).Cells(0).Value = zgrzewy(ii).nr_zgrzewu

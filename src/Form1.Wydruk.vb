@@ -12,7 +12,7 @@ Partial Public Class Form1
         Dim chartImageRect As Rectangle
         Dim txt As String
         Dim scale1, scale2 As Single
-        Dim titleFont, boldFont, regFont As Font
+        Dim titleFont, smallFont, regFont As Font
         Dim format As StringFormat
         Dim cols_count, cols_count2, cols_count3 As Integer
         Dim cols_count_2, cols_count2_2, cols_count3_2 As Integer
@@ -34,15 +34,14 @@ Partial Public Class Form1
 
         titleFont = New Font("Times New Roman", 16)
         regFont = New Font("Times New Roman", 12)
-        ' Despite its name, boldFont is a regular Arial 10. Its height sets the row pitch of the
-        ' reading table.
-        boldFont = New Font("Arial", 10)
+        ' The height of smallFont, a regular Arial 10, sets the row pitch of the reading table.
+        smallFont = New Font("Arial", 10)
         txt = "Przebieg procesu zgrzewania"
         ' All three sizes measure the same text. Only the heights are used, as the line pitch for
         ' each font.
         Dim titleSize As SizeF = e.Graphics.MeasureString(txt, titleFont)
         Dim regSize As SizeF = e.Graphics.MeasureString(txt, regFont)
-        Dim smallRegSize As SizeF = e.Graphics.MeasureString(txt, boldFont)
+        Dim smallRegSize As SizeF = e.Graphics.MeasureString(txt, smallFont)
         ' Every DrawString below is clipped to prnRect, whose height is one title line. Only X and
         ' Y move from cell to cell.
         format = New StringFormat
@@ -53,10 +52,10 @@ Partial Public Class Form1
             format.Alignment = StringAlignment.Near
             e.Graphics.DrawString(aktulne_napisy.wydruk_chartTitle, titleFont, Brushes.Blue, prnRect, format)
             prnRect.Y += CInt(titleSize.Height)
-            ' In this layout the machine line uses boldFont and carries a fixed " EOPX  " after
+            ' In this layout the machine line uses smallFont and carries a fixed " EOPX  " after
             ' the label.
             Dim line = aktulne_napisy.wydruk_zgrzewarka + " EOPX  " + odczyt.typ + aktulne_napisy.wydruk_nrfabryczny + odczyt.nr_wyrobu + aktulne_napisy.wydruk_wersja + odczyt.wersja_programu
-            e.Graphics.DrawString(line, boldFont, Brushes.Black, prnRect, format)
+            e.Graphics.DrawString(line, smallFont, Brushes.Black, prnRect, format)
             prnRect.Y += CInt(regSize.Height)
             e.Graphics.DrawString(aktulne_napisy.wydruk_numer_zgrzewu, regFont, Brushes.Black, prnRect, format)
             prnRect.X = cols_count
@@ -272,7 +271,7 @@ Partial Public Class Form1
                         ' X advances only when a cell is drawn, so a skipped cell shifts the rest
                         ' of that row left.
                         If Ti < zgrzewy(biezacy_zgrzew).liczba_odczytow Then
-                            e.Graphics.DrawString(line, boldFont, Brushes.Black, prnRect, format)
+                            e.Graphics.DrawString(line, smallFont, Brushes.Black, prnRect, format)
                             prnRect.X += odstep_kol
                         End If
                     End If
@@ -282,7 +281,7 @@ Partial Public Class Form1
         Next i
         titleFont.Dispose()
         regFont.Dispose()
-        boldFont.Dispose()
+        smallFont.Dispose()
         format.Dispose()
     End Sub
     ''' <summary>
