@@ -376,8 +376,6 @@ Partial Public Class Form1
     ''' chart and the map, and enables the weld tools when the machine type is known.
     ''' </summary>
     Sub Przetworz_tekst()
-        Dim addmarker As String
-
         Read_info_line()
 
         ' An unknown machine type skips weld parsing, and the weld tools are disabled further down.
@@ -413,8 +411,7 @@ Partial Public Class Form1
                 ' functions. The map type is passed as an integer.
                 WebBrowser2.Document.InvokeScript("Initialize", New Object() {InitialZoom, InitialLatitude, InitialLongitude, CInt(InitialMapType)})
 
-                addmarker = "1"
-                WebBrowser2.Document.InvokeScript("AddMarker", New Object() {addmarker, InitialLatitude, InitialLongitude})
+                WebBrowser2.Document.InvokeScript("AddMarker", New Object() {"1", InitialLatitude, InitialLongitude})
 
                 ToolStripButton6.Enabled = True
 

@@ -224,8 +224,7 @@ Partial Public Class Form1
             ' The map type is passed as an Integer so the script gets a plain number, not an enum
             ' object.
             WebBrowser2.Document.InvokeScript("Initialize", New Object() {InitialZoom, InitialLatitude, InitialLongitude, CInt(InitialMapType)})
-            Dim MarkerName As String = "Name"
-            WebBrowser2.Document.InvokeScript("AddMarker", New Object() {MarkerName, InitialLatitude, InitialLongitude})
+            WebBrowser2.Document.InvokeScript("AddMarker", New Object() {"Name", InitialLatitude, InitialLongitude})
 
 
         Else

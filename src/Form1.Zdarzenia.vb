@@ -205,7 +205,7 @@ Partial Public Class Form1
 
         ile_wierszy = 0
 
-        pages.Add(ile_wierszy, CType(Nothing, pageDetails)) ' Start our first page.
+        pages.Add(ile_wierszy, New pageDetails()) ' Start our first page.
 
         gridX = 0 'zapamietanie ile kolumn sie miesci
         Dim temp_width As Integer = DataGridView1.RowHeadersWidth
@@ -473,7 +473,7 @@ Partial Public Class Form1
         End If
 
         DataGridView1.Rows.Clear()
-        Fillgrid_eop(operator_combo1.Text, Convert.ToInt32(filtr_zgrzewy_od.Value), Convert.ToInt32(filtr_zgrzewy_do.Value)) ' wypelnienie tebeli przefiltrowamymi danymi
+        Fillgrid_eop(operator_combo1.Text, filtr_zgrzewy_od.Value, filtr_zgrzewy_do.Value) ' wypelnienie tebeli przefiltrowamymi danymi
 
         ' Row 0 is selected only when gridIndex is above 0, so an empty filter result does not
         ' index a missing row.
@@ -503,7 +503,7 @@ Partial Public Class Form1
         End If
 
         DataGridView1.Rows.Clear()
-        Fillgrid_eop(budowa_combo1.Text, Convert.ToInt32(filtr_zgrzewy_od.Value), Convert.ToInt32(filtr_zgrzewy_do.Value))
+        Fillgrid_eop(budowa_combo1.Text, filtr_zgrzewy_od.Value, filtr_zgrzewy_do.Value)
 
         If gridIndex > 0 Then
             DataGridView1.ClearSelection()
@@ -522,7 +522,7 @@ Partial Public Class Form1
         End If
 
         DataGridView1.Rows.Clear()
-        Fillgrid_eop(budowa_combo1.Text, Convert.ToInt32(filtr_zgrzewy_od.Value), Convert.ToInt32(filtr_zgrzewy_do.Value))
+        Fillgrid_eop(budowa_combo1.Text, filtr_zgrzewy_od.Value, filtr_zgrzewy_do.Value)
         If gridIndex > 0 Then
             DataGridView1.ClearSelection()
             DataGridView1.Rows(0).Selected = True ' Ustawia na pierwszej lini gdy zmieniany jest filtr.
@@ -688,7 +688,7 @@ Partial Public Class Form1
         If filtr_zgrzewy_od.Value > 0 Then
             DataGridView1.Rows.Clear()
 
-            Fillgrid_eop(aktulne_napisy.filtr_wszystko, Convert.ToInt32(filtr_zgrzewy_od.Value), Convert.ToInt32(filtr_zgrzewy_do.Value))
+            Fillgrid_eop(aktulne_napisy.filtr_wszystko, filtr_zgrzewy_od.Value, filtr_zgrzewy_do.Value)
             If gridIndex > 0 Then
                 DataGridView1.ClearSelection()
                 DataGridView1.Rows(0).Selected = True ' Ustawia na pierwszej lini gdy zmieniany jest filtr.
@@ -712,7 +712,7 @@ Partial Public Class Form1
 
             DataGridView1.Rows.Clear()
 
-            Fillgrid_eop(aktulne_napisy.filtr_wszystko, Convert.ToInt32(filtr_zgrzewy_od.Value), Convert.ToInt32(filtr_zgrzewy_do.Value))
+            Fillgrid_eop(aktulne_napisy.filtr_wszystko, filtr_zgrzewy_od.Value, filtr_zgrzewy_do.Value)
             If gridIndex > 0 Then
                 DataGridView1.ClearSelection()
                 DataGridView1.Rows(0).Selected = True ' Ustawia na pierwszej lini gdy zmieniany jest filtr.
@@ -732,7 +732,7 @@ Partial Public Class Form1
 
             DataGridView1.Rows.Clear()
 
-            Fillgrid_eop(aktulne_napisy.filtr_wszystko, Convert.ToInt32(filtr_zgrzewy_od.Value), Convert.ToInt32(filtr_zgrzewy_do.Value))
+            Fillgrid_eop(aktulne_napisy.filtr_wszystko, filtr_zgrzewy_od.Value, filtr_zgrzewy_do.Value)
             If gridIndex > 0 Then
                 DataGridView1.ClearSelection()
                 DataGridView1.Rows(0).Selected = True ' Ustawia na pierwszej lini gdy zmieniany jest filtr.
@@ -756,7 +756,7 @@ Partial Public Class Form1
 
             DataGridView1.Rows.Clear()
 
-            Fillgrid_eop(aktulne_napisy.filtr_wszystko, Convert.ToInt32(filtr_zgrzewy_od.Value), Convert.ToInt32(filtr_zgrzewy_do.Value))
+            Fillgrid_eop(aktulne_napisy.filtr_wszystko, filtr_zgrzewy_od.Value, filtr_zgrzewy_do.Value)
             If gridIndex > 0 Then
                 DataGridView1.ClearSelection()
                 DataGridView1.Rows(0).Selected = True ' Ustawia na pierwszej lini gdy zmieniany jest filtr.
@@ -777,7 +777,7 @@ Partial Public Class Form1
 
             DataGridView1.Rows.Clear()
 
-            Fillgrid_eop(aktulne_napisy.filtr_wszystko, Convert.ToInt32(filtr_zgrzewy_od.Value), Convert.ToInt32(filtr_zgrzewy_do.Value))
+            Fillgrid_eop(aktulne_napisy.filtr_wszystko, filtr_zgrzewy_od.Value, filtr_zgrzewy_do.Value)
             If gridIndex > 0 Then
                 DataGridView1.ClearSelection()
                 DataGridView1.Rows(0).Selected = True ' Ustawia na pierwszej lini gdy zmieniany jest filtr.
