@@ -11,8 +11,8 @@ Partial Public Class Form1
         Dim jezyk_plik As Integer
         Dim i As Integer
         Dim n As Integer
-        Dim tablica As Array
-        Dim listport As Integer = 12
+        Dim nazwy_portow As Array
+        Dim indeks_predkosci As Integer = 12
         Dim pom As String = " "
         Dim id As Integer = 0
         Dim znaleziony As Boolean = False
@@ -34,7 +34,7 @@ Partial Public Class Form1
         'Odczyt ustawien z pliku ostatnio zapamietanych -----------------------------------------------------------------------------------------------------------------------------
         Try
             plik = FreeFile()
-            ' The reads must stay in the same order and count as the fields written to raute.cfg.
+            ' The reads must stay in the same order and count as the fields written to raport.cfg.
             ' If any read fails, the catch below replaces the port, location and map fields with
             ' defaults.
             FileOpen(plik, Application.StartupPath & "\raport.cfg", OpenMode.Input)
@@ -62,7 +62,7 @@ Partial Public Class Form1
             alfa = (dane_plikowe.wsp_temp)
             FileClose(plik)
         Catch ex As Exception
-            ' These are the fallback values used when raute.cfg is missing or unreadable.
+            ' These are the fallback values used when raport.cfg is missing or unreadable.
             tpx = 30
             tpy = 30
             Me.Location = New Point(tpx, tpy)
@@ -90,13 +90,13 @@ Partial Public Class Form1
         End Try
         'Obsluga portów COM   -----------------------------------------------------------------------------------------------------------------------------
 
-        tablica = IO.Ports.SerialPort.GetPortNames()
-        For i = 0 To UBound(tablica)
-            ToolPortlCombo1.Items.Add(tablica(i))
+        nazwy_portow = IO.Ports.SerialPort.GetPortNames()
+        For i = 0 To UBound(nazwy_portow)
+            ToolPortlCombo1.Items.Add(nazwy_portow(i))
             ' The saved port is copied to COMPort only if it is among the ports present now.
             ' Otherwise the first listed port is used with 57600 baud, 8 data bits, no parity and
             ' one stop bit.
-            If tablica(i) = (COMPort_tmp.PortName) Then
+            If nazwy_portow(i) = (COMPort_tmp.PortName) Then
                 id = i
                 znaleziony = True
                 With COMPort
@@ -110,7 +110,7 @@ Partial Public Class Form1
         Next i
         ' With no ports, a placeholder item is added so that Items(id) with id 0 still exists
         ' below.
-        If UBound(tablica) = -1 Then
+        If UBound(nazwy_portow) = -1 Then
             id = 0
             rs_port = "brak"
             rs_speed = "-"
@@ -132,7 +132,8 @@ Partial Public Class Form1
             pom = COMPort.PortName & "/" & Str((COMPort.BaudRate))
         End If
         ToolStripStatusLabel2.Text = pom
-        ' Items were added in the same order as tablica, so id indexes the matching port name.
+        ' Items were added in the same order as nazwy_portow, so id indexes the matching port
+        ' name.
         ToolPortlCombo1.Text = (ToolPortlCombo1.Items(id))
         'Predkosci portów com    -----------------------------------------------------------------------------------------------------------------------------
         ToolSpeedComboBox1.Items.Add("110")
@@ -156,8 +157,8 @@ Partial Public Class Form1
 
         ' The lookup matches the port's current rate against the strings above. Only rates in that
         ' list can be found.
-        listport = ToolSpeedComboBox1.FindStringExact(COMPort.BaudRate)
-        ToolSpeedComboBox1.Text = (ToolSpeedComboBox1.Items(listport))
+        indeks_predkosci = ToolSpeedComboBox1.FindStringExact(COMPort.BaudRate)
+        ToolSpeedComboBox1.Text = (ToolSpeedComboBox1.Items(indeks_predkosci))
         'Ustawianie napisó pocztkowych -----------------------------------------------------------------------------------------------------------------------------
         numer_zgrzewu_label.Text = " "
         StatusStrip1.Text = " "

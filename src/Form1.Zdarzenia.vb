@@ -24,7 +24,7 @@ Partial Public Class Form1
         Dim pageWidth As Int32
 
         Dim tekst_nagl As String
-        Dim Dane As Byte()
+        Dim rowHeightFactor As Byte()
 
         Dim coord_x, coord_y As Integer
 
@@ -45,7 +45,7 @@ Partial Public Class Form1
         Dim format As New StringFormat()
 
         b = DateTime.Now
-        ReDim Dane(5000)
+        ReDim rowHeightFactor(5000)
 
         format.Alignment = StringAlignment.Near
         format.LineAlignment = StringAlignment.Near
@@ -72,12 +72,12 @@ Partial Public Class Form1
         ' Static keeps the page index between PrintPage calls, because each call draws a single
         ' page and returns with HasMorePages set. It is reset to 0 on the last page so the next
         ' preview or print starts again at page 1.
-        Static filedPageIndex As Integer = 0
+        Static nextPageIndex As Integer = 0
 
 
         ' pages is shared with PrintDocument3_BeginPrint, which rebuilds it for text lines. When
         ' this runs, startRow and rows are used as grid row indexes.
-        For j = filedPageIndex To pages.Count - 1
+        For j = nextPageIndex To pages.Count - 1
             rect = New Rectangle(coord_x, coord_y, DataGridView1.RowHeadersWidth, DataGridView1.ColumnHeadersHeight)
             coord_y += DataGridView1.ColumnHeadersHeight
 
@@ -103,22 +103,22 @@ Partial Public Class Form1
 
             For gridRow = pages(j).startRow To pages(j).startRow + pages(j).rows - 1
                 coord_x = 50 + DataGridView1.RowHeadersWidth
-                ' Dane holds a height multiplier per grid row: 1 normally, 2 when column 1 or 2
-                ' holds more than 9 characters. It is indexed by grid row number, so rows above
-                ' 5000 do not fit.
-                Dane(gridRow) = 1
+                ' rowHeightFactor holds a height multiplier per grid row: 1 normally, 2 when column
+                ' 1 or 2 holds more than 9 characters. It is indexed by grid row number, so rows
+                ' above 5000 do not fit.
+                rowHeightFactor(gridRow) = 1
                 For gridCol = pages(j).startCol To pages(j).startCol + pages(j).columns - 1 ' to protect against case where total columns aren't in the page.. (page width < all column widths)
                     If (gridCol = 1 Or gridCol = 2) Then
 
                         If (Len(DataGridView1.Item(gridCol, gridRow).Value.ToString()) > 9 Or Len(DataGridView1.Item(gridCol, gridRow).Value.ToString()) > 9) Then
-                            Dane(gridRow) = 2
+                            rowHeightFactor(gridRow) = 2
 
                         End If
                     End If
                 Next
                 For gridCol = pages(j).startCol To pages(j).startCol + pages(j).columns - 1 ' to protect against case where total columns aren't in the page.. (page width < all column widths)
                     ' Skip here if you want to implement "landscape mode, based on actual column widths.
-                    rect = New Rectangle(coord_x, coord_y, DataGridView1.Columns(gridCol).Width, Dane(gridRow) * DataGridView1.Rows(gridRow).Height)
+                    rect = New Rectangle(coord_x, coord_y, DataGridView1.Columns(gridCol).Width, rowHeightFactor(gridRow) * DataGridView1.Rows(gridRow).Height)
                     e.Graphics.DrawRectangle(Pens.Black, rect)
                     e.Graphics.DrawString(DataGridView1.Item(gridCol, gridRow).Value.ToString, DataGridView1.Font, Brushes.Black, rect, format)
                     coord_x += DataGridView1.Columns(gridCol).Width
@@ -126,16 +126,16 @@ Partial Public Class Form1
 
                 ' The next row moves down by the same multiplied height, so doubled rows do not
                 ' overlap the row below.
-                coord_y += Dane(gridRow) * DataGridView1.Rows(gridRow).Height
+                coord_y += rowHeightFactor(gridRow) * DataGridView1.Rows(gridRow).Height
 
             Next
 
             If j <> pages.Count - 1 Then
-                filedPageIndex = j + 1
+                nextPageIndex = j + 1
                 e.HasMorePages = True
                 Return
             Else
-                filedPageIndex = 0
+                nextPageIndex = 0
             End If
 
         Next
@@ -296,7 +296,7 @@ Partial Public Class Form1
         Dim text_font As Font
         Dim wysokosc_zakladek As Byte
         Dim linie_tekstu As String()
-        Dim nrLinii, i_nrLinii As Integer
+        Dim coord_x, coord_y As Integer
         Dim Rectangle1, Rectangle4, Rectangle2, Rectangle3 As Rectangle
         Dim linia_poczatkowaX, linia_poczatkowaY, linia_koncowaX, linia_koncowaY As Point
 
@@ -333,42 +333,42 @@ Partial Public Class Form1
         Dim ile_linii As Integer = (linie_tekstu.GetUpperBound(0) - 1)
 
         format.Alignment = StringAlignment.Near
-        nrLinii = 50
-        i_nrLinii = Rectangle1.Bottom
+        coord_x = 50
+        coord_y = Rectangle1.Bottom
         Dim rect As Rectangle
 
         ' Static for the same reason as in PrintDocument2: one page per call. It is reset to 0
         ' after the last page so a second preview starts from the beginning. The text has no
         ' columns, so only the first page across of each band is printed.
-        Static filedPageIndex2 As Integer = 0
+        Static nextPageIndex As Integer = 0
 
 
-        For j = filedPageIndex2 To pages.Count - 1 Step maxPagesWide
-            rect = New Rectangle(nrLinii, i_nrLinii, DataGridView1.RowHeadersWidth, DataGridView1.ColumnHeadersHeight)
+        For j = nextPageIndex To pages.Count - 1 Step maxPagesWide
+            rect = New Rectangle(coord_x, coord_y, DataGridView1.RowHeadersWidth, DataGridView1.ColumnHeadersHeight)
             ' Str puts a leading space before a positive number, which separates it from the label
             ' text.
             e.Graphics.DrawString(aktulne_napisy.wydruk_strona + Str(j \ maxPagesWide + 1), Label1.Font, System.Drawing.Brushes.Black, Rectangle3, format)
 
-            nrLinii += rect.Width
-            i_nrLinii = Rectangle1.Bottom + 10
-            i_nrLinii = Rectangle1.Bottom + DataGridView1.ColumnHeadersHeight + 10
+            coord_x += rect.Width
+            coord_y = Rectangle1.Bottom + 10
+            coord_y = Rectangle1.Bottom + DataGridView1.ColumnHeadersHeight + 10
 
             For i As Integer = pages(j).startRow To (pages(j).startRow + pages(j).rows - 1)
-                nrLinii = 50 + DataGridView1.RowHeadersWidth
+                coord_x = 50 + DataGridView1.RowHeadersWidth
                 ' Each text line gets a fixed 1000-wide box of one line height. Longer text is
                 ' clipped by the rectangle.
-                rect = New Rectangle(nrLinii, i_nrLinii, 1000, wysokosc_zakladek)
+                rect = New Rectangle(coord_x, coord_y, 1000, wysokosc_zakladek)
                 e.Graphics.DrawString(linie_tekstu(i), text_font, Brushes.Black, rect, format)
-                i_nrLinii += wysokosc_zakladek
+                coord_y += wysokosc_zakladek
             Next
 
             If j <> pages.Count - maxPagesWide Then
-                filedPageIndex2 = j + maxPagesWide
+                nextPageIndex = j + maxPagesWide
                 e.HasMorePages = True
                 text_font.Dispose()
                 Return
             Else
-                filedPageIndex2 = 0
+                nextPageIndex = 0
             End If
         Next
         text_font.Dispose()
