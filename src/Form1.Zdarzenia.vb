@@ -188,7 +188,7 @@ Partial Public Class Form1
 
         Dim pageWidth As Integer
         Dim pageHeigh As Integer
-        Dim ile_wierszy As Integer
+        Dim klucz_strony As Integer
         Dim wysokosc_wiersza As Integer
         Dim kl_wiersz As Integer
         Dim ile_wydrukowanych_wierszy As Integer
@@ -203,9 +203,9 @@ Partial Public Class Form1
         Dim ile_linii As Integer = (linie_tekstu.GetUpperBound(0) - 1)
 
 
-        ile_wierszy = 0
+        klucz_strony = 0
 
-        pages.Add(ile_wierszy, New pageDetails()) ' Start our first page.
+        pages.Add(klucz_strony, New pageDetails()) ' Start our first page.
 
         gridX = 0 'zapamietanie ile kolumn sie miesci
         Dim temp_width As Integer = DataGridView1.RowHeadersWidth
@@ -218,17 +218,17 @@ Partial Public Class Form1
             Else
                 ' This closes the current horizontal page with the number of columns that fitted.
                 ' The next key then starts at gridCol, which holds only that one column so far.
-                pages.Item(ile_wierszy) = New pageDetails With {.columns = gridX, .rows = 0, .startCol = pages.Item(ile_wierszy).startCol} 'zapamietanie ile kolumn sie miesci
+                pages.Item(klucz_strony) = New pageDetails With {.columns = gridX, .rows = 0, .startCol = pages.Item(klucz_strony).startCol} 'zapamietanie ile kolumn sie miesci
                 temp_width = DataGridView1.RowHeadersWidth + DataGridView1.Columns(gridCol).Width ' tak jak poatwieniue wyzej
                 gridX = 1 ' zaczyna sie nowa zakladka
-                ile_wierszy += 1
-                pages.Add(ile_wierszy, New pageDetails With {.startCol = gridCol}) ' nowa strona, gridcol nowe miejsce startowe.
+                klucz_strony += 1
+                pages.Add(klucz_strony, New pageDetails With {.startCol = gridCol}) ' nowa strona, gridcol nowe miejsce startowe.
             End If
             ' On the last column, a page that never overflowed still has columns = 0 and gets the
             ' count here. Without this the rightmost page would print no columns.
             If gridCol = DataGridView1.Columns.Count - 1 Then ' sprawdzenie czy jest cos na koncu kolumn
-                If pages.Item(ile_wierszy).columns = 0 Then
-                    pages.Item(ile_wierszy) = New pageDetails With {.columns = gridX, .rows = 0, .startCol = pages.Item(ile_wierszy).startCol}
+                If pages.Item(klucz_strony).columns = 0 Then
+                    pages.Item(klucz_strony) = New pageDetails With {.columns = gridX, .rows = 0, .startCol = pages.Item(klucz_strony).startCol}
                 End If
             End If
         Next
@@ -236,7 +236,7 @@ Partial Public Class Form1
         ' 0..2 give 3.
         maxPagesWide = pages.Keys.Max + 1
 
-        ile_wierszy = 0
+        klucz_strony = 0
         ile_wydrukowanych_wierszy = 0
         wysokosc_wiersza = DataGridView1.ColumnHeadersHeight
         For gridRow = 0 To ile_linii ' ile stron w pionie
@@ -251,17 +251,17 @@ Partial Public Class Form1
                 ' Every page in the current band gets the same row count and startRow, taken from
                 ' the band's first key. This keeps all horizontal slices of a band covering the
                 ' same lines.
-                pages.Item(ile_wierszy) = New pageDetails With {.columns = pages.Item(ile_wierszy).columns, .rows = ile_wydrukowanych_wierszy, .startCol = pages.Item(ile_wierszy).startCol, .startRow = pages.Item(ile_wierszy).startRow} ' zapisuje ile jest wierszy na danej stronie
+                pages.Item(klucz_strony) = New pageDetails With {.columns = pages.Item(klucz_strony).columns, .rows = ile_wydrukowanych_wierszy, .startCol = pages.Item(klucz_strony).startCol, .startRow = pages.Item(klucz_strony).startRow} ' zapisuje ile jest wierszy na danej stronie
                 For kl_wiersz = 1 To maxPagesWide - 1
-                    pages.Item(ile_wierszy + kl_wiersz) = New pageDetails With {.columns = pages.Item(ile_wierszy + kl_wiersz).columns, .rows = ile_wydrukowanych_wierszy, .startCol = pages.Item(ile_wierszy + kl_wiersz).startCol, .startRow = pages.Item(ile_wierszy).startRow}
+                    pages.Item(klucz_strony + kl_wiersz) = New pageDetails With {.columns = pages.Item(klucz_strony + kl_wiersz).columns, .rows = ile_wydrukowanych_wierszy, .startCol = pages.Item(klucz_strony + kl_wiersz).startCol, .startRow = pages.Item(klucz_strony).startRow}
                 Next
                 ' Keys are laid out band by band: key = band * maxPagesWide + horizontal index.
                 ' For example, with 3 pages across, band 2 uses keys 6, 7 and 8.
-                ile_wierszy += maxPagesWide
-                For temp_row = 0 To maxPagesWide - 1 ' ile stron w poziomie a ile_wierszy to ile takich przekreczen bylo.
+                klucz_strony += maxPagesWide
+                For temp_row = 0 To maxPagesWide - 1 ' ile stron w poziomie a klucz_strony to ile takich przekreczen bylo.
                     ' New band pages copy columns and startCol from the first band (keys
                     ' 0..maxPagesWide-1) and begin at the line that overflowed.
-                    pages.Add(ile_wierszy + temp_row, New pageDetails With {.columns = pages.Item(temp_row).columns, .rows = 0, .startCol = pages.Item(temp_row).startCol, .startRow = gridRow}) ' i tworzy sie odrazy o jeden wiersz w dol?
+                    pages.Add(klucz_strony + temp_row, New pageDetails With {.columns = pages.Item(temp_row).columns, .rows = 0, .startCol = pages.Item(temp_row).startCol, .startRow = gridRow}) ' i tworzy sie odrazy o jeden wiersz w dol?
                 Next
                 ' The new page already holds the overflowing line, so its height restarts at two
                 ' line heights and the count at 1.
@@ -274,8 +274,8 @@ Partial Public Class Form1
             ' remaining count. Without this the last lines would not print.
             If gridRow = ile_linii Then ' sprawdzenie czy jest cos na koncu wierszy
                 For temp_row = 0 To maxPagesWide - 1
-                    If pages.Item(ile_wierszy + temp_row).rows = 0 Then
-                        pages.Item(ile_wierszy + temp_row) = New pageDetails With {.columns = pages.Item(ile_wierszy + temp_row).columns, .rows = ile_wydrukowanych_wierszy, .startCol = pages.Item(ile_wierszy + temp_row).startCol, .startRow = pages.Item(ile_wierszy + temp_row).startRow}
+                    If pages.Item(klucz_strony + temp_row).rows = 0 Then
+                        pages.Item(klucz_strony + temp_row) = New pageDetails With {.columns = pages.Item(klucz_strony + temp_row).columns, .rows = ile_wydrukowanych_wierszy, .startCol = pages.Item(klucz_strony + temp_row).startCol, .startRow = pages.Item(klucz_strony + temp_row).startRow}
 
                     End If
 
